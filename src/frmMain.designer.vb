@@ -1,0 +1,66 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents llUrl As System.Windows.Forms.LinkLabel
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents gb4 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblDistance2 As System.Windows.Forms.Label
+    Friend WithEvents mtb6 As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents lblTempo3 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents mtb5 As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lblTime2 As System.Windows.Forms.Label
+    Friend WithEvents lblTimeResult As System.Windows.Forms.Label
+    Friend WithEvents lblFastestMarathon As System.Windows.Forms.Label
+    Friend WithEvents lblFastestHalfMarathon As System.Windows.Forms.Label
+    Friend WithEvents lblFastest10km As System.Windows.Forms.Label
+    Friend WithEvents lblFastestRun As System.Windows.Forms.Label
+    Friend WithEvents lblLongestRun As System.Windows.Forms.Label
+    Friend WithEvents lblTotalDistance As System.Windows.Forms.Label
+    Friend WithEvents lblTotalRuns As System.Windows.Forms.Label
+    Friend WithEvents pdoc2 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents pdoc3 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents mtbTimeMax As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents lblTimeMax As System.Windows.Forms.Label
+    Friend WithEvents TabPage7 As System.Windows.Forms.TabPage
+    Friend WithEvents cboAimsSelect As System.Windows.Forms.ComboBox
+    Friend WithEvents cboAims As System.Windows.Forms.ComboBox
+    Friend WithEvents lblAimDistance As System.Windows.Forms.Label
+    Friend WithEvents lblEndDate As System.Windows.Forms.Label
+    Friend WithEvents lblStartDate As System.Windows.Forms.Label
+    Friend WithEvents lblRunnedDistance As System.Windows.Forms.Label
+    Friend WithEvents lblPacer As System.Windows.Forms.Label
+    Friend WithEvents lblDifference As System.Windows.Forms.Label
+    Friend WithEvents picPacer As System.Windows.Forms.PictureBox
+    Friend WithEvents picAim As System.Windows.Forms.PictureBox
+    Friend WithEvents picRunnedDistance As System.Windows.Forms.PictureBox
+    Friend WithEvents lblTimeLeft As System.Windows.Forms.Label
+    Friend WithEvents btnEditAim As System.Windows.Forms.Button
+    Friend WithEvents picFlag As System.Windows.Forms.PictureBox
+    Friend WithEvents picBehind As System.Windows.Forms.PictureBox
+    Friend WithEvents picRunner As System.Windows.Forms.PictureBox
+    Friend WithEvents lblRemainingDistance As System.Windows.Forms.Label
+    Friend WithEvents mnuTools As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSettings As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ils16 As System.Windows.Forms.ImageList
+    Friend WithEvents chkShowOnlyActiveShoes As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPage8 As System.Windows.Forms.TabPage
+    Friend WithEvents scDecorations As System.Windows.Forms.SplitContainer
+    Friend WithEvents lblDecorations As System.Windows.Forms.Label
+    Friend WithEvents llSms As System.Windows.Forms.LinkLabel
+    Friend WithEvents lvwDecorations As System.Windows.Forms.ListView
+    Friend WithEvents lvwRaces As System.Windows.Forms.ListView
+    Friend WithEvents lvwReport As System.Windows.Forms.ListView
+    Friend WithEvents lblFastestHalfMarathonValue As System.Windows.Forms.Label
+    Friend WithEvents lblFastestMarathonValue As System.Windows.Forms.Label
+    Friend WithEvents lblFastestRunValue As System.Windows.Forms.Label
+    Friend WithEvents lblFastest10kmValue As System.Windows.Forms.Label
+    Friend WithEvents lblLongestRunValue As System.Windows.Forms.Label
+    Friend WithEvents lblTotalDistanceValue As System.Windows.Forms.Label
+
+End Class
