@@ -415,7 +415,7 @@ Partial Public Class frmMain
         If IsNumeric(sDistance) Then
 
             ' Fixed positions: hours are characters 1-2, minutes 4-5, and seconds run from 7 on.
-            If IsNumeric(Left(sTime, 2)) Then iH = CInt(Left(sTime, 2))
+            If IsNumeric(Strings.Left(sTime, 2)) Then iH = CInt(Strings.Left(sTime, 2))
             If IsNumeric(Mid(sTime, 4, 2)) Then iM = CInt(Mid(sTime, 4, 2))
             If IsNumeric(Mid(sTime, 7)) Then iSec = CInt(Mid(sTime, 7))
 
@@ -442,7 +442,7 @@ Partial Public Class frmMain
         ' "4:45" gives 285 and "5" gives 300.
         If intColon > 0 Then
             ' Colon found
-            strMin = Left(strPace, intColon - 1)
+            strMin = Strings.Left(strPace, intColon - 1)
             strSec = Mid(strPace, intColon + 1)
             If IsNumeric(strMin) And IsNumeric(strSec) Then
                 strSec = CStr(CDbl(strSec) + CDbl(strMin) * 60)

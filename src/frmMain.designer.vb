@@ -62,5 +62,7 @@ Partial Class frmMain
     Friend WithEvents lblFastest10kmValue As System.Windows.Forms.Label
     Friend WithEvents lblLongestRunValue As System.Windows.Forms.Label
     Friend WithEvents lblTotalDistanceValue As System.Windows.Forms.Label
+    Friend WithEvents pdia As System.Windows.Forms.PrintDialog
+    Friend WithEvents ppd As System.Windows.Forms.PrintPreviewDialog
 
 End Class
