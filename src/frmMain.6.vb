@@ -363,7 +363,7 @@ Partial Public Class frmMain
 
         Try
             'Create request
-            Dim req As HttpWebRequest = HttpWebRequest.Create("https://updates.example/applications/version-joggaren.txt")
+            Dim req As HttpWebRequest = HttpWebRequest.Create(My.Settings.UpdateUrl & "version-joggaren.txt")
             ' The user agent names the application so the update request can be told apart from
             ' other traffic.
             req.UserAgent = Application.ProductName + " Update"

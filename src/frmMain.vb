@@ -128,7 +128,7 @@ Partial Public Class frmMain
     ' Formulärhändelse Load
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Kontrollera om programmet är uppdaterat
-        If IsVersionUpToDate() = False Then frmUpdate.ShowDialog()
+        If My.Settings.UpdateCheck AndAlso IsVersionUpToDate() = False Then frmUpdate.ShowDialog()
 
         Text = Application.ProductName & " " & Application.ProductVersion
 

@@ -51,7 +51,7 @@ Public Class frmUpdate
         Application.DoEvents()
         Threading.Thread.Sleep(1000)
 
-        source = "https://updates.example/applications/Joggaren.exe"
+        source = My.Settings.UpdateUrl & "Joggaren.exe"
         downloadFiles = Path.GetDirectoryName(Application.ExecutablePath) + "\Joggaren.exe"
         Try
             Dim Client As New WebClient()

@@ -90,6 +90,18 @@ Namespace My
                 Me("UpdateCheck") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://updates.example/applications/")>  _
+        Public Property UpdateUrl() As String
+            Get
+                Return CType(Me("UpdateUrl"),String)
+            End Get
+            Set
+                Me("UpdateUrl") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
