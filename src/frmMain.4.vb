@@ -26,7 +26,7 @@ Partial Public Class frmMain
                     Case "Running"
                         .CommandText = "CREATE TABLE " & strTable & " (ID counter, Name nvarchar(255) WITH Compression, Location nvarchar(255) WITH Compression, Country nvarchar(255) WITH Compression, Distance single, Division nvarchar(255) WITH Compression, [Time] single, [Date] date, OverallPosition int, DivisionPosition int, Path nvarchar(255) WITH Compression, Url nvarchar(255) WITH Compression, Comment ntext WITH Compression, HiddenComment ntext WITH Compression, ImagePath TEXT(255) WITH Compression, ThumbnailPath TEXT(255) WITH Compression, Race bit, VirtualRace bit, Shoes int, Organizer nvarchar(255) WITH Compression)"
                     Case "Shoes"
-                        .CommandText = "CREATE TABLE " & strTable & " (ID counter, Description nvarchar(255) WITH Compression, Active bit)"
+                        .CommandText = "CREATE TABLE " & strTable & " (ID counter, Description nvarchar(255) WITH Compression, Active bit, Comment TEXT(255) WITH Compression)"
                     Case "Calendar"
                         .CommandText = "CREATE TABLE " & strTable & " (ID counter, RaceDate datetime, RaceName nvarchar(100) WITH Compression, Description nvarchar(255) WITH Compression, Url nvarchar(255) WITH Compression)"
                     Case "Aims"
