@@ -44,8 +44,7 @@ Public Class JetTests
         strFile = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".mdb")
         CallForm(GetType(frmMain), "CreateDatabase", strFile, 5)
         strConn = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strFile
-        ' As frmMain_Load and frmAdd do: a training run and a race (Race written as 1) in shoe 1.
-        CallForm(GetType(frmMain), "AddColumn", strConn, "Shoes", "Comment")
+        ' As frmAdd does: a training run and a race (Race written as 1) in shoe 1.
         CallForm(GetType(frmAddShoes), "AddShoes", strConn, "Asics", "bra")
         For Each run As Object() In {New Object() {"Slingan", 0S, 1650, "2024-5-3", "5500", ""}, New Object() {"Lidingöloppet", 1S, 9000, "2024-9-28", "30000", "tufft"}}
             CallForm(GetType(frmAdd), "AddRun", strConn, run(0), "Lidingö", run(1), run(2), run(3), run(4), "Sverige", "", "", "", run(5), "", "", "", "", 1, "", False)
