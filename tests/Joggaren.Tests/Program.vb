@@ -1,0 +1,42 @@
+Imports System.Reflection
+
+' Drives the program as a user does: its main window is the default instance (My.Forms.frmMain)
+' that every other form talks to, and a new database is made through its own File menu.
+Friend Module Program
+
+    Friend ReadOnly Property Main As frmMain
+        Get
+            Return Joggaren.My.MyProject.Forms.frmMain
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Opens the main window with no database remembered, then makes a new one in the temp folder
+    ''' with "Ny databas...", answering its file dialog.
+    ''' </summary>
+    Friend Function StartWithNewDatabase() As String
+        Joggaren.My.MySettings.Default.Database = ""
+        Main.Show()
+        Application.DoEvents()
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+        AnswerFile(strFile)
+        Main.mnuNew.PerformClick()
+        Return strFile
+    End Function
+
+    ''' <summary>
+    ''' Ends the main window; the next use of Main makes a new one, as at a new start.
+    ''' </summary>
+    Friend Sub CloseMain()
+        Main.Dispose()
+        Joggaren.My.MyProject.Forms.frmMain = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Calls a private method of the program's forms.
+    ''' </summary>
+    Friend Function CallPrivate(obj As Object, strName As String, ParamArray args() As Object) As Object
+        Return obj.GetType().GetMethod(strName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(obj, args)
+    End Function
+
+End Module
