@@ -179,7 +179,7 @@ Partial Public Class frmMain
         frmSettings.ShowDialog()
     End Sub
 
-    Private Sub mtb1_TextChanged1(sender As Object, e As System.EventArgs)
+    Private Sub mtb1_TextChanged1(sender As Object, e As System.EventArgs) Handles mtb1.TextChanged
         Dim iMin, iSec As Integer
 
         ' The text is read as "mm:ss": two minute digits, a separator, then seconds from position
@@ -201,7 +201,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub mtb2_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub mtb2_TextChanged(sender As Object, e As System.EventArgs) Handles mtb2.TextChanged
         Dim hh, mm As Integer
         Dim x As Single
 
@@ -220,11 +220,11 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub mtb3_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub mtb3_TextChanged(sender As Object, e As System.EventArgs) Handles mtb3.TextChanged
         CalculateTempo(mtb3.Text, mtb4.Text)
     End Sub
 
-    Private Sub mtb4_TextChanged(sender As Object, e As System.EventArgs)
+    Private Sub mtb4_TextChanged(sender As Object, e As System.EventArgs) Handles mtb4.TextChanged
         CalculateTempo(mtb3.Text, mtb4.Text)
     End Sub
 
@@ -243,11 +243,11 @@ Partial Public Class frmMain
         tmrType.Start()
     End Sub
 
-    Private Sub pdoc_BeginPrint(sender As Object, e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub pdoc_BeginPrint(sender As Object, e As System.Drawing.Printing.PrintEventArgs) Handles pdoc.BeginPrint
         iRow = 0
     End Sub
 
-    Private Sub pdoc_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub pdoc_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles pdoc.PrintPage
         Dim fntText As New Font("Courier", 10)
         Dim fntHeader As New Font("Courier", 11, FontStyle.Bold)
         Dim xPos, yPos As Single
@@ -473,13 +473,13 @@ Partial Public Class frmMain
         If rbTraining.Checked Then GetStatistics(sConn, rbAll.Checked, rbTraining.Checked, rbRace.Checked)
     End Sub
 
-    Private Sub sc_Resize(sender As Object, e As System.EventArgs)
+    Private Sub sc_Resize(sender As Object, e As System.EventArgs) Handles sc.Resize, sc.VisibleChanged
         ' Keeps the description box 2 pixels narrower than the right panel whenever the panel's
         ' size changes.
         txtDescription.Width = sc.Panel2.Width - 2
     End Sub
 
-    Private Sub sc_SplitterMoved(sender As Object, e As System.Windows.Forms.SplitterEventArgs)
+    Private Sub sc_SplitterMoved(sender As Object, e As System.Windows.Forms.SplitterEventArgs) Handles sc.SplitterMoved
         txtDescription.Width = sc.Panel2.Width - 2
     End Sub
 

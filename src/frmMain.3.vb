@@ -1,7 +1,7 @@
 Partial Public Class frmMain
     Inherits Form
 
-    Private Sub tabMain_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub tabMain_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tabMain.Click
 
         Select Case tabMain.SelectedTab.Name
             Case "Running"
@@ -146,7 +146,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub tabMain_TabIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub tabMain_TabIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles tabMain.TabIndexChanged, cboAims.SelectedIndexChanged
 
         If tabMain.SelectedTab.Name = "Aims" Then
             If cboAims.SelectedIndex > 0 Then
@@ -176,7 +176,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub tmrType_Tick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub tmrType_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrType.Tick
 
         ' Stopping first makes each pause in typing reload the list once. The TextChanged handlers
         ' restart the timer, so the reload waits until typing stops. A hidden form skips the
@@ -188,7 +188,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub tsMain_ItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs)
+    Private Sub tsMain_ItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles tsMain.ItemClicked
 
         Select Case e.ClickedItem.Name
             Case "Run"
@@ -337,18 +337,18 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub txtDistanceMax_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txtDistanceMax_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtDistanceMax.TextChanged
         ' Restarting resets the interval, so each keystroke postpones the search.
         tmrType.Stop()
         tmrType.Start()
     End Sub
 
-    Private Sub txtDistanceMin_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txtDistanceMin_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtDistanceMin.TextChanged
         tmrType.Stop()
         tmrType.Start()
     End Sub
 
-    Private Sub txtName_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txtName_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtName.TextChanged
         tmrType.Stop()
         tmrType.Start()
     End Sub

@@ -43,7 +43,7 @@ Partial Public Class frmMain
     Friend WithEvents chkHideVirtual As System.Windows.Forms.CheckBox
 
     ' Combobox Shoes
-    Private Sub cboShoes_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboShoes_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboShoes.SelectedIndexChanged, cboListRace.SelectedIndexChanged
         ' sConn stays empty until Load or mnuNew assigns it. Len treats Nothing as 0, so no
         ' listing is attempted before a database is open.
         If Len(sConn) > 0 Then
@@ -54,13 +54,28 @@ Partial Public Class frmMain
     End Sub
 
     ' Combobox År
-    Private Sub cboYear_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboYear_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboYear.TextChanged
         ' Same guard as the shoes filter: without a connection string there is nothing to list.
         If Len(sConn) > 0 Then
             ' Enumerera löprundor
             ListRuns(sConn, lvwMain, cboListRace.SelectedIndex, cboYear.Text, txtName.Text, _
                      txtDistanceMin.Text, txtDistanceMax.Text, cboShoes.SelectedIndex, mtbTimeMax.Text, "DESC", -1, False)
         End If
+    End Sub
+
+    ' Combobox Träningsmål: historiska, pågående eller framtida
+    Private Sub cboAimsSelect_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAimsSelect.SelectedIndexChanged
+        EnumAims(sConn, cboAims, cboAimsSelect.SelectedIndex)
+    End Sub
+
+    ' Comboboxarna till diagrammet
+    Private Sub cboChart_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboChart.SelectedIndexChanged, cboChartYear.SelectedIndexChanged, cboChartYearPrev.SelectedIndexChanged, cboRace.SelectedIndexChanged
+        GetChart(sConn, cboChart.SelectedIndex, cboRace.SelectedIndex, cboChartYear.Text, cboChartYearPrev.Text)
+    End Sub
+
+    ' Redigera valt träningsmål
+    Private Sub btnEditAim_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEditAim.Click
+        frmEditAim.ShowDialog()
     End Sub
 
     Private Sub chkHideVirtual_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkHideVirtual.CheckedChanged
@@ -80,7 +95,7 @@ Partial Public Class frmMain
     End Sub
 
     ' Visa tooltip
-    Private Sub chtStats_GetToolTipText(ByVal sender As Object, ByVal e As System.Windows.Forms.DataVisualization.Charting.ToolTipEventArgs)
+    Private Sub chtStats_GetToolTipText(ByVal sender As Object, ByVal e As System.Windows.Forms.DataVisualization.Charting.ToolTipEventArgs) Handles chtStats.GetToolTipText
         Dim cstr1 As String = ""
         Dim cstr2 As String = ""
         Select Case CType(e.HitTestResult.ChartElementType, System.Windows.Forms.DataVisualization.Charting.ChartElementType)
@@ -570,7 +585,7 @@ Partial Public Class frmMain
 
     ' Händelse dubbelklickat på listvy
     ' Vad göra: Redigera vald händelse
-    Private Sub lvwEvents_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub lvwEvents_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lvwEvents.DoubleClick
 
         ' The edit dialog opens only with exactly one event selected.
         If lvwEvents.SelectedItems.Count <> 1 Then Exit Sub
@@ -581,7 +596,7 @@ Partial Public Class frmMain
     End Sub
 
     ' Fält markerat i listvy
-    Private Sub lvwEvents_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lvwEvents_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwEvents.SelectedIndexChanged
 
         If lvwEvents.SelectedItems.Count = 1 Then
             ' Delete
@@ -600,7 +615,7 @@ Partial Public Class frmMain
     End Sub
 
     ' Sortering av listvy lvwMain, löprundor
-    Private Sub lvwMain_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub lvwMain_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvwMain.ColumnClick
 
         ' Determine whether clicked column is already being sorted
         If e.Column = lvwColumnSorter.SortColumn Then
@@ -623,7 +638,7 @@ Partial Public Class frmMain
 
     ' Händelse dubbelklickat på listvy
     ' Vad göra: Redigerad vald löprunda
-    Private Sub lvwMain_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub lvwMain_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lvwMain.DoubleClick
 
         If lvwMain.Items.Count <= 0 Then Exit Sub
 
@@ -633,7 +648,7 @@ Partial Public Class frmMain
     End Sub
 
     ' Selekterad rad löprunda
-    Private Sub lvwMain_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lvwMain_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvwMain.SelectedIndexChanged
 
         ' En (1) rad markerad: aktivera Delete-knappen
         If lvwMain.SelectedItems.Count = 1 Then
@@ -646,7 +661,7 @@ Partial Public Class frmMain
 
     ' Händelse dubbelklickat på listvy
     ' Vad göra: Redigerad vald skodel
-    Private Sub lvwShoes_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub lvwShoes_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles lvwShoes.DoubleClick
 
         ' The shoe editor opens only with exactly one shoe selected.
         If lvwShoes.SelectedItems.Count <> 1 Then Exit Sub
@@ -657,9 +672,14 @@ Partial Public Class frmMain
     End Sub
 
     ' Fält markerat i listvy
-    Private Sub lvwShoes_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub lvwShoes_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lvwShoes.SelectedIndexChanged
         ' Delete
         tsMain.Items("Delete").Enabled = lvwShoes.SelectedItems.Count = 1
+    End Sub
+
+    ' Skor aktiva/inaktiva
+    Private Sub lvwShoes_ItemChecked(ByVal sender As Object, ByVal e As ItemCheckedEventArgs) Handles lvwShoes.ItemChecked
+        If Not bListShoes Then ChangeShoeStatus(sConn, e.Item.Tag, e.Item.Checked)
     End Sub
 
     ' Meny Avsluta
@@ -668,7 +688,7 @@ Partial Public Class frmMain
         Me.Close()
     End Sub
 
-    Private Sub mnuNew_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNew.Click
         Dim ofd As SaveFileDialog = New SaveFileDialog()
 
         ' Befintlig databas

@@ -1,0 +1,39 @@
+' Job 1, start, and job 17, calculator: frmMain opens with no database (My.Settings.Database empty).
+<TestFixture>
+Public Class MainFormTests
+
+    Private Function ShowMain() As frmMain
+        Dim frm As New frmMain()
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    <Test>
+    Public Sub MainWindowOpensWithTabsAndToolbar()
+        Using frm As frmMain = ShowMain()
+            Assert.AreEqual({"Running", "Chart", "Statistics", "Shoes", "Calculator", "Events", "Aims", "Decorations"},
+                            frm.tabMain.TabPages.Cast(Of TabPage).Select(Function(tp) tp.Name).ToArray())
+            Assert.AreEqual({"Run", "Print", "Preview", "Delete", "Exit"},
+                            frm.tsMain.Items.Cast(Of ToolStripItem).Select(Function(tsi) tsi.Name).ToArray())
+        End Using
+    End Sub
+
+    <Test>
+    Public Sub CalculatorFillsResults()
+        Using frm As frmMain = ShowMain()
+            ' A click on the tab header: it selects the tab, then raises Click, which sets the masks.
+            frm.tabMain.SelectedIndex = 4
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.tabMain, {EventArgs.Empty})
+            frm.mtb1.Text = "05:00"
+            frm.mtb2.Text = "12,0"
+            frm.mtb3.Text = "10"
+            frm.mtb4.Text = "00:50:00"
+            frm.mtb5.Text = "10"
+            frm.mtb6.Text = "05:30"
+            Assert.AreEqual({"min/km = 12,0 km/h", "km/h = 5:0 min/km", "5:00", "00:55:00"},
+                            {frm.lbl1.Text, frm.lbl2.Text, frm.lblTempoResult.Text, frm.lblTimeResult.Text})
+        End Using
+    End Sub
+
+End Class
