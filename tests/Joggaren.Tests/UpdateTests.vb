@@ -12,6 +12,7 @@ Public Class UpdateTests
     <SetUp>
     Public Sub StartServer()
         Dim intPort As Integer = New Random().Next(20000, 40000)
+        intRequests = 0
         lst = New HttpListener()
         lst.Prefixes.Add("http://127.0.0.1:" & intPort & "/")
         lst.Start()
