@@ -231,7 +231,8 @@ Partial Public Class frmMain
 
         cn.Dispose()
 
-        ' When no run has both a time and a distance, lblStats keeps whatever text it had before.
+        ' The average line follows the list: with no run that has both a time and a distance it is empty.
+        lblStats.Text = ""
         If lTotalDistance > 0 Then
             Try
                 'Stats.

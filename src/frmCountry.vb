@@ -1,7 +1,9 @@
 Public Class frmCountry
 	Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
-		Me.Dispose()
+		' Closed before it is disposed: under Mono a modal form disposed first never raises
+		' FormClosed, and the forms ShowDialog disabled stay disabled.
 		Me.Close()
+		Me.Dispose()
 	End Sub
 
 	Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
@@ -13,8 +15,8 @@ Public Class frmCountry
 			frmEdit.cboCountries.Text = Me.lvwCountries.SelectedItems.Item(0).Text
 		End If
 
-		Me.Dispose()
 		Me.Close()
+		Me.Dispose()
 
 	End Sub
 

@@ -18,8 +18,10 @@ Public Class frmEdit
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        Me.Dispose()
+        ' Closed before it is disposed: under Mono a modal form disposed first never raises
+        ' FormClosed, and the forms ShowDialog disabled stay disabled.
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
@@ -83,8 +85,8 @@ Public Class frmEdit
 
 
 
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
     ''' <summary>

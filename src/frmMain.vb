@@ -54,7 +54,8 @@ Partial Public Class frmMain
     End Sub
 
     ' Combobox År
-    Private Sub cboYear_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboYear.TextChanged
+    ' A DropDownList's Text changes only with its selection, and Mono raises no TextChanged then.
+    Private Sub cboYear_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboYear.SelectedIndexChanged
         ' Same guard as the shoes filter: without a connection string there is nothing to list.
         If Len(sConn) > 0 Then
             ' Enumerera löprundor

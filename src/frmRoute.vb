@@ -41,8 +41,10 @@ Public Class frmRoute
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        Me.Dispose()
+        ' Closed before it is disposed: under Mono a modal form disposed first never raises
+        ' FormClosed, and the forms ShowDialog disabled stay disabled.
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
@@ -52,8 +54,8 @@ Public Class frmRoute
         'Update cboRoute in frmAdd
         EnumRoutes(frmMain.sConn, frmAdd.cboRoute)
 
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub frmRoute_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -2,8 +2,10 @@ Imports System.Data.OleDb
 
 Public Class frmSelectShoes
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
-        MyBase.Dispose()
+        ' Closed before it is disposed: under Mono a modal form disposed first never raises
+        ' FormClosed, and the forms ShowDialog disabled stay disabled.
         Me.Close()
+        MyBase.Dispose()
     End Sub
 
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
@@ -11,8 +13,8 @@ Public Class frmSelectShoes
             frmEdit.txtShoes.Text = lvwShoes.SelectedItems(0).Text
             frmEdit.txtShoes.Tag = lvwShoes.SelectedItems(0).Tag
         End If
-        MyBase.Dispose()
         Me.Close()
+        MyBase.Dispose()
     End Sub
 
     Private Sub frmSelectShoes_Load(sender As Object, e As EventArgs) Handles Me.Load
