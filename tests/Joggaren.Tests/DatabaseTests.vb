@@ -22,6 +22,8 @@ Public Class DatabaseTests
         ' The columns that frmMain_Load would add to an older database are there from the start.
         Assert.IsTrue(CallPrivate(Main, "ColumnExist", Main.sConn, "Running", "HiddenComment"))
         CloseMain()
+        ' A new start reads the settings that the menu saved.
+        Joggaren.My.MySettings.Default.Reload()
         Main.Show()
         Assert.AreEqual(strFile, Main.ssMain.Items(0).Text)
         Assert.AreEqual("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strFile, Main.sConn)
