@@ -1,8 +1,8 @@
 Imports System.Data.OleDb
 Public Class frmEditAim
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
-        Me.Dispose()
         Close()
+        Me.Dispose()
     End Sub
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
         If (EditAim(frmMain.sConn, CStr(frmMain.btnEditAim.Tag), Me.txtAim.Text, Me.txtDistance.Text, Me.dtpFrom.Value, Me.dtpTo.Value) = 1) Then
@@ -10,8 +10,8 @@ Public Class frmEditAim
             ' already at 1. Setting the same index again raises no event.
             frmMain.cboAimsSelect.SelectedIndex = 0
             frmMain.cboAimsSelect.SelectedIndex = 1
-            Me.Dispose()
             Close()
+            Me.Dispose()
         Else
             MsgBox("Något gick fel.", MsgBoxStyle.Exclamation)
         End If

@@ -3,8 +3,8 @@ Imports System.Data.OleDb
 Public Class frmEditEvent
 
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
-        Dispose()
         Me.Close()
+        Dispose()
     End Sub
 
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
@@ -21,8 +21,8 @@ Public Class frmEditEvent
 
         End If
 
-        Dispose()
         Me.Close()
+        Dispose()
 
     End Sub
 

@@ -10,15 +10,16 @@ Public Class frmEditShoes
     End Sub
 
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
         ' Needs an item still selected in frmMain.lvwShoes, otherwise SelectedItems(0) throws.
         Call EditShoes(frmMain.sConn, frmMain.lvwShoes.SelectedItems(0).Tag, txtName.Text, txtDescription.Text, chkActive.Checked)
-        Me.Dispose()
+        Call frmMain.ListShoes(frmMain.sConn, frmMain.lvwShoes, frmMain.chkShowOnlyActiveShoes.Checked)
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub frmEditShoes_Load(sender As Object, e As EventArgs) Handles MyBase.Load

@@ -455,13 +455,13 @@ Partial Public Class frmMain
         ' This skips only when neither button is checked. It passes whenever either one is
         ' selected.
         If rbMale.Checked Or rbFemale.Checked Then
-            GetDecorations(sConn, lvwDecorations, False)
+            GetDecorations(sConn, lvwDecorations, chkHideVirtual.Checked)
         End If
     End Sub
 
     Private Sub rbMale_CheckedChanged(sender As Object, e As System.EventArgs) Handles rbMale.CheckedChanged
         If rbMale.Checked Or rbFemale.Checked Then
-            GetDecorations(sConn, lvwDecorations, False)
+            GetDecorations(sConn, lvwDecorations, chkHideVirtual.Checked)
         End If
     End Sub
 

@@ -137,7 +137,7 @@ Partial Public Class frmMain
                 tsMain.Items("Print").Enabled = lvwReport.Items.Count > 0
                 tsMain.Items("Preview").Enabled = False
                 tsMain.Items("Delete").Enabled = False
-                GetDecorations(sConn, lvwDecorations, False)
+                GetDecorations(sConn, lvwDecorations, chkHideVirtual.Checked)
                 ssMain.Items(2).Text = lvwReport.Items.Count.ToString & " st."
                 If lvwReport.SelectedItems.Count = 0 Then
                     ssMain.Items(4).Text = ""
@@ -166,6 +166,7 @@ Partial Public Class frmMain
             lblRemainingDistance.Text = "Återstående (km):"
             lblDifference.Text = "Före eller efter farthållaren (km):"
             lblTimeLeft.Text = "Tid kvar (dagar):"
+            lblAverage.Text = "Snittdistans (km/dag):"
             picAim.Width = 0
             picBehind.Visible = False
             picRunner.Visible = False

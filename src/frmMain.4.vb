@@ -440,6 +440,8 @@ Partial Public Class frmMain
                                 ' runs in its period gets no row from the grouped sum. The labels
                                 ' then read 0 instead of keeping the previous goal's figures.
                                 lblRunnedDistance.Text = "Avklarad distans (km): 0"
+                                lblRemainingDistance.Text = "Återstående (km):"
+                                lblAverage.Text = "Snittdistans (km/dag):"
                                 picRunnedDistance.Width = 0
                                 picBehind.Width = 0
                                 picRunner.Visible = False

@@ -116,6 +116,8 @@ Partial Public Class frmMain
                     ' hidden. x is the calendar year and y is the summed distance in km.
                     cmdc_Local.CommandText = "SELECT DATEDIFF('yyyy', 0, Date), YEAR(Date) AS x, SUM(Distance) / 1000 As y FROM " &
                             "Running WHERE " & sqlCommand & " GROUP BY DATEDIFF('yyyy', 0, Date), YEAR(Date)"
+                    ' No earlier year to compare with here: cmdp_Local has no query in this view.
+                    strYearPrev = ""
             End Select
 
             ' Starts as Nothing so the reader is defined when no previous year is charted.

@@ -445,7 +445,7 @@ Partial Public Class frmMain
                     Case 7
                         lvwReport.Columns.Item(6).Text = My.Resources.strCountry
                 End Select
-                ListSvettdroppen(sConn, lvwReport, False)
+                ListSvettdroppen(sConn, lvwReport, chkHideVirtual.Checked)
 
                 If lvwReport.Items.Count > 0 Then
                     tsMain.Items("Print").Enabled = True
@@ -454,7 +454,7 @@ Partial Public Class frmMain
                 End If
 
                 'Z-stuff...
-            ElseIf lngSelected >= 15 AndAlso lngSelected <= 17 Then
+            ElseIf lngSelected >= 15 AndAlso lngSelected <= 18 Then
                 'Remove Organizer from report
                 If lvwReport.Columns.Count = 7 Then
                     lvwReport.Columns.RemoveAt(6)
@@ -621,22 +621,25 @@ Partial Public Class frmMain
                 If rbMale.Checked Then
                     'Find the correct time
                     Select Case lvwDecorations.SelectedItems(0).Index
-                        ' Male limits in seconds: 10800 = 3:00:00, 9600 = 2:40:00, 8400 = 2:20:00.
-                        ' Index 15 is the loosest limit and 17 the tightest.
-                        Case 15 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 10800"
-                        Case 16 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 9600"
-                        Case 17 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 8400"
+                        ' Male limits in seconds, those GetDecorations ticks by: 11400 = 3:10:00,
+                        ' 10800 = 3:00:00, 10200 = 2:50:00, 9600 = 2:40:00. Index 15 is the loosest
+                        ' limit and 18 the tightest.
+                        Case 15 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 11400"
+                        Case 16 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 10800"
+                        Case 17 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 10200"
+                        Case 18 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 9600"
                     End Select
 
                     'Female
                 ElseIf rbFemale.Checked Then
                     'Find the correct time
                     Select Case lvwDecorations.SelectedItems(0).Index
-                        ' Female limits in seconds: 12600 = 3:30:00, 11400 = 3:10:00, 9900 =
-                        ' 2:45:00.
+                        ' Female limits in seconds: 12600 = 3:30:00, 12000 = 3:20:00, 11400 =
+                        ' 3:10:00, 10500 = 2:55:00.
                         Case 15 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 12600"
-                        Case 16 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 11400"
-                        Case 17 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 9900"
+                        Case 16 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 12000"
+                        Case 17 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 11400"
+                        Case 18 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 10500"
                     End Select
 
                 End If

@@ -2,8 +2,8 @@ Imports System.Data.OleDb
 
 Public Class frmNewAim
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
-        Dispose()
         Close()
+        Dispose()
     End Sub
 
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
@@ -14,8 +14,8 @@ Public Class frmNewAim
             frmMain.cboAimsSelect.SelectedIndex = 0
             frmMain.cboAimsSelect.SelectedIndex = 1
 
-            Dispose()
             Close()
+            Dispose()
         Else
             MsgBox("Något gick fel.", MsgBoxStyle.Exclamation)
         End If

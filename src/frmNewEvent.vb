@@ -1,8 +1,8 @@
 Public Class frmNewEvent
 
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
@@ -13,8 +13,8 @@ Public Class frmNewEvent
             frmMain.ListEvents(frmMain.sConn, frmMain.lvwEvents)
         End If
 
-        Me.Dispose()
         Me.Close()
+        Me.Dispose()
 
     End Sub
 

@@ -56,7 +56,7 @@ Partial Class frmSettings
         Me.lblGarminConnectUsername.Name = "lblGarminConnectUsername"
         Me.lblGarminConnectUsername.Size = New System.Drawing.Size(167, 13)
         Me.lblGarminConnectUsername.TabIndex = 27
-        Me.lblGarminConnectUsername.Text = "Användaramn på Garmin Connect"
+        Me.lblGarminConnectUsername.Text = "Användarnamn på Garmin Connect"
         '
         'txtGarminConnectUserName
         '

@@ -1,7 +1,7 @@
 Public Class frmSettings
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
-        MyBase.Dispose()
         Me.Close()
+        MyBase.Dispose()
     End Sub
 
     Private Sub cmdOK_Click(sender As Object, e As EventArgs) Handles cmdOK.Click
@@ -10,8 +10,8 @@ Public Class frmSettings
         My.Settings.UpdateCheck = Me.chkUpdate.Checked
         My.Settings.GarminConnectUsername = Me.txtGarminConnectUserName.Text
 
-        MyBase.Dispose()
         Me.Close()
+        MyBase.Dispose()
     End Sub
 
     Private Sub frmSettings_Load(sender As Object, e As EventArgs) Handles Me.Load
