@@ -4,14 +4,14 @@ Imports System.Net
 
 Public Class frmUpdate
     Private Sub btnNo_Click(sender As Object, e As EventArgs) Handles btnNo.Click
-        MyBase.Dispose()
         Me.Close()
+        MyBase.Dispose()
     End Sub
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         frmMain.bolShutdown = True
-        MyBase.Dispose()
         Me.Close()
+        MyBase.Dispose()
     End Sub
 
     Private Sub btnYes_Click(sender As Object, e As EventArgs) Handles btnYes.Click
