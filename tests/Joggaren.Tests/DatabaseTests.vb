@@ -59,4 +59,43 @@ Public Class DatabaseTests
         Assert.AreEqual(strFile, Main.ssMain.Items(0).Text)
     End Sub
 
+    <Test>
+    Public Sub StartAddsMissingColumnsAndSettingsTable()
+        ' Job 1: a database from an older version, without the later columns and Settings table.
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".mdb")
+        Dim strConn As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & strFile
+        Call New ADOX.Catalog().Create(strConn)
+        Dim asm As Reflection.Assembly = GetType(frmMain).Assembly
+        Dim cn As Object = Activator.CreateInstance(asm.GetType("System.Data.OleDb.OleDbConnection"), strConn)
+        Dim cmd As Object = Activator.CreateInstance(asm.GetType("System.Data.OleDb.OleDbCommand"))
+        cn.Open()
+        cmd.Connection = cn
+        For Each strSql As String In {"CREATE TABLE Running (ID counter, Name nvarchar(255), [Date] date, Race bit)", "CREATE TABLE Shoes (ID counter, Description nvarchar(255), Active bit)"}
+            cmd.CommandText = strSql
+            cmd.ExecuteNonQuery()
+        Next
+        cn.Close()
+
+        Joggaren.My.MySettings.Default.Database = strFile
+        Main.Show()
+        Assert.AreEqual(strFile, Main.ssMain.Items(0).Text)
+        For Each strColumn As String In {"VirtualRace", "ImagePath", "ThumbnailPath", "HiddenComment", "Url"}
+            Assert.IsTrue(CallPrivate(Main, "ColumnExist", strConn, "Running", strColumn), strColumn)
+        Next
+        Assert.IsTrue(CallPrivate(Main, "ColumnExist", strConn, "Shoes", "Comment"))
+        Assert.IsTrue(CallPrivate(Main, "TableExists", strConn, "Settings"))
+    End Sub
+
+    <Test>
+    Public Sub ExitEndsTheProgramAndKeepsTheSettings()
+        ' Job 23: the menu's Exit, then the save that the application framework makes at the end.
+        Dim strFile As String = StartWithNewDatabase()
+        Dim frm As frmMain = Main
+        frm.mnuExit.PerformClick()
+        Assert.IsTrue(frm.IsDisposed)
+        Joggaren.My.MySettings.Default.Save()
+        Joggaren.My.MySettings.Default.Reload()
+        Assert.AreEqual(strFile, Joggaren.My.MySettings.Default.Database)
+    End Sub
+
 End Class
