@@ -3,11 +3,8 @@
 Public Class DatabaseTests
 
     <TearDown>
-    Public Sub CloseForms()
-        For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            frm.Dispose()
-        Next
-        CloseMain()
+    Public Sub Finish()
+        CloseForms()
     End Sub
 
     <Test>

@@ -24,7 +24,7 @@ Public Class MainFormTests
         Using frm As frmMain = ShowMain()
             ' A click on the tab header: it selects the tab, then raises Click, which sets the masks.
             frm.tabMain.SelectedIndex = 4
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.tabMain, {EventArgs.Empty})
+            Raise(frm.tabMain, "Click", EventArgs.Empty)
             frm.mtb1.Text = "05:00"
             frm.mtb2.Text = "12,0"
             frm.mtb3.Text = "10"

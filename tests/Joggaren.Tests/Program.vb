@@ -39,4 +39,38 @@ Friend Module Program
         Return obj.GetType().GetMethod(strName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(obj, args)
     End Function
 
+    ''' <summary>
+    ''' Raises a control's protected On<strEvent>, as Windows Forms does for what the user does.
+    ''' </summary>
+    Friend Sub Raise(ctl As Control, strEvent As String, e As EventArgs)
+        ctl.GetType().GetMethod("On" & strEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(ctl, {e})
+    End Sub
+
+    ''' <summary>
+    ''' A click on a tab header: the tab is selected, then tabMain raises Click.
+    ''' </summary>
+    Friend Sub ClickTab(strName As String)
+        Main.tabMain.SelectedTab = Main.tabMain.TabPages(strName)
+        Raise(Main.tabMain, "Click", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' A click on a toolbar button, which does nothing while it is disabled. Mono's
+    ''' ToolStripItem.PerformClick raises only the item's Click, not the toolbar's ItemClicked that
+    ''' frmMain handles, so that is raised as a mouse click does.
+    ''' </summary>
+    Friend Sub ClickToolbar(strName As String)
+        If Main.tsMain.Items(strName).Enabled Then Raise(Main.tsMain, "ItemClicked", New ToolStripItemClickedEventArgs(Main.tsMain.Items(strName)))
+    End Sub
+
+    ''' <summary>
+    ''' Closes the forms a test left open, then the main window.
+    ''' </summary>
+    Friend Sub CloseForms()
+        For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            frm.Dispose()
+        Next
+        CloseMain()
+    End Sub
+
 End Module

@@ -17,11 +17,8 @@ Public Class RunningTests
     End Sub
 
     <TearDown>
-    Public Sub CloseForms()
-        For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            frm.Dispose()
-        Next
-        CloseMain()
+    Public Sub Finish()
+        CloseForms()
     End Sub
 
     ''' <summary>
@@ -42,21 +39,9 @@ Public Class RunningTests
         Return lvi.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(si) si.Text).ToArray()
     End Function
 
-    Private Shared Sub Raise(ctl As Control, strEvent As String, e As EventArgs)
-        ctl.GetType().GetMethod("On" & strEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(ctl, {e})
-    End Sub
-
     ''' <summary>
     ''' Toolbar Run on the Running tab, then the type: training (0) or race (1).
     ''' </summary>
-    ''' <summary>
-    ''' A click on an enabled toolbar button: Mono's ToolStripItem.PerformClick raises only the item's
-    ''' Click, not the toolbar's ItemClicked that frmMain handles, so that is raised as a click does.
-    ''' </summary>
-    Private Shared Sub ClickToolbar(strName As String)
-        If Main.tsMain.Items(strName).Enabled Then Raise(Main.tsMain, "ItemClicked", New ToolStripItemClickedEventArgs(Main.tsMain.Items(strName)))
-    End Sub
-
     Private Function OpenAdd(iType As Integer) As frmAdd
         ClickToolbar("Run")
         Dim frm As frmAdd = Joggaren.My.MyProject.Forms.frmAdd
