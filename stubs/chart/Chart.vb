@@ -230,13 +230,20 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
             End Using
         End Sub
 
+        ''' <summary>
+        ''' Mono's print preview leaves its preview controller on the document and its PrintDialog
+        ''' wraps whatever controller is there, so the standard one is set before printing and again
+        ''' after: a print after a preview reaches the printer, and a preview after a print previews.
+        ''' </summary>
         Public Sub Print(ByVal showPrintDialog As Boolean)
+            PrintDocument.PrintController = New StandardPrintController()
             If showPrintDialog Then
                 Using dlg As New PrintDialog With {.Document = PrintDocument}
                     If dlg.ShowDialog() <> DialogResult.OK Then Return
                 End Using
             End If
             PrintDocument.Print()
+            PrintDocument.PrintController = New StandardPrintController()
         End Sub
     End Class
 
