@@ -567,13 +567,13 @@ Partial Public Class frmMain
     Private Sub llSms_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llSms.LinkClicked
         ' The label text itself is the target. The shell opens it with the program associated with
         ' it, such as a browser for a web address.
-        System.Diagnostics.Process.Start(llSms.Text)
+        OpenLink(llSms.Text)
     End Sub
 
     ' Adress till hemsidan
     Private Sub llUrl_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llUrl.LinkClicked
         ' As with llSms, the link target is the label text that GetEventInfo filled in.
-        System.Diagnostics.Process.Start(llUrl.Text)
+        OpenLink(llUrl.Text)
     End Sub
 
     ' Lista ej slutförda delmål

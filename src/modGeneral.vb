@@ -870,4 +870,16 @@ Module modGeneral
     End Function
 
 
+    ''' <summary>
+    ''' Opens a link with the program the system associates with it. Mono 6 no longer hands a web
+    ''' address to the desktop's opener and throws instead, so there xdg-open gets it.
+    ''' </summary>
+    Public Sub OpenLink(ByVal strUrl As String)
+        Try
+            System.Diagnostics.Process.Start(strUrl)
+        Catch ex As System.ComponentModel.Win32Exception
+            System.Diagnostics.Process.Start("xdg-open", strUrl)
+        End Try
+    End Sub
+
     End Module
