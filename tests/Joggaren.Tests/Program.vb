@@ -73,4 +73,29 @@ Friend Module Program
         CloseMain()
     End Sub
 
+    ''' <summary>
+    ''' Toolbar Run on the Running tab, then the type: training (0) or race (1).
+    ''' </summary>
+    Friend Function OpenAdd(iType As Integer) As frmAdd
+        ClickToolbar("Run")
+        Dim frm As frmAdd = Joggaren.My.MyProject.Forms.frmAdd
+        frm.cboType.SelectedIndex = iType
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' frmAdd opened that way, with the date, route, distance and hh:mm:ss time filled in.
+    ''' </summary>
+    Friend Function FillAdd(iType As Integer, dt As Date, strName As String, strDistance As String, strTime As String) As frmAdd
+        Dim frm As frmAdd = OpenAdd(iType)
+        frm.dtp.Value = dt
+        frm.cboRoute.Text = strName
+        frm.txtDistance.Text = strDistance
+        Dim arrTime() As String = strTime.Split(":"c)
+        frm.cboHours.Text = arrTime(0)
+        frm.cboMinutes.Text = arrTime(1)
+        frm.cboSeconds.Text = arrTime(2)
+        Return frm
+    End Function
+
 End Module

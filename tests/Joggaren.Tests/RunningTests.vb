@@ -39,28 +39,6 @@ Public Class RunningTests
         Return lvi.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(si) si.Text).ToArray()
     End Function
 
-    ''' <summary>
-    ''' Toolbar Run on the Running tab, then the type: training (0) or race (1).
-    ''' </summary>
-    Private Function OpenAdd(iType As Integer) As frmAdd
-        ClickToolbar("Run")
-        Dim frm As frmAdd = Joggaren.My.MyProject.Forms.frmAdd
-        frm.cboType.SelectedIndex = iType
-        Return frm
-    End Function
-
-    Private Function FillAdd(iType As Integer, dt As Date, strName As String, strDistance As String, strTime As String) As frmAdd
-        Dim frm As frmAdd = OpenAdd(iType)
-        frm.dtp.Value = dt
-        frm.cboRoute.Text = strName
-        frm.txtDistance.Text = strDistance
-        Dim arrTime() As String = strTime.Split(":"c)
-        frm.cboHours.Text = arrTime(0)
-        frm.cboMinutes.Text = arrTime(1)
-        frm.cboSeconds.Text = arrTime(2)
-        Return frm
-    End Function
-
     Private Sub AddRun(iType As Integer, dt As Date, strName As String, strDistance As String, strTime As String, Optional iShoe As Integer = -1, Optional bolVirtual As Boolean = False)
         Dim frm As frmAdd = FillAdd(iType, dt, strName, strDistance, strTime)
         frm.cboShoes.SelectedIndex = iShoe
