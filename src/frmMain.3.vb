@@ -216,12 +216,15 @@ Partial Public Class frmMain
                 ' Print, Preview and Delete choose the tab by SelectedIndex, while Run chooses it
                 ' by tab name. The values 0, 1, 3, 5 and 7 must keep matching the tab order, or
                 ' these branches act on the wrong list.
+                ' Mono's print dialog and preview leave their own print controller on the document, so
+                ' Print and Preview each set the one they need.
                 Select Case tabMain.SelectedIndex
                     Case 0
                         If lvwMain.Items.Count > 0 Then
                             SetPrinterSettings(pdoc, False)
                             pdia.Document = pdoc
                             If pdia.ShowDialog() = DialogResult.OK Then
+                                pdoc.PrintController = New Printing.StandardPrintController()
                                 pdoc.Print()
                             End If
                         End If
@@ -240,6 +243,7 @@ Partial Public Class frmMain
                                     SetPrinterSettings(pdoc2, False)
                                     pdia.Document = pdoc2
                                     If pdia.ShowDialog() = DialogResult.OK Then
+                                        pdoc2.PrintController = New Printing.StandardPrintController()
                                         pdoc2.Print()
                                     End If
                                 End If
@@ -248,6 +252,7 @@ Partial Public Class frmMain
                                     SetPrinterSettings(pdoc3, True)
                                     pdia.Document = pdoc3
                                     If pdia.ShowDialog() = DialogResult.OK Then
+                                        pdoc3.PrintController = New Printing.StandardPrintController()
                                         pdoc3.Print()
                                     End If
                                 End If
@@ -260,6 +265,7 @@ Partial Public Class frmMain
                         If lvwMain.Items.Count > 0 Then
                             SetPrinterSettings(pdoc, False)
                             ppd.Document = pdoc
+                            pdoc.PrintController = New Printing.PreviewPrintController()
                             ppd.ShowDialog()
                         End If
                     Case 1
@@ -272,10 +278,12 @@ Partial Public Class frmMain
                                 Case 6
                                     SetPrinterSettings(pdoc2, False)
                                     ppd.Document = pdoc2
+                                    pdoc2.PrintController = New Printing.PreviewPrintController()
                                     ppd.ShowDialog()
                                 Case 7
                                     SetPrinterSettings(pdoc3, True)
                                     ppd.Document = pdoc3
+                                    pdoc3.PrintController = New Printing.PreviewPrintController()
                                     ppd.ShowDialog()
                             End Select
                         End If

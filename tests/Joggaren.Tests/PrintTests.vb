@@ -1,9 +1,10 @@
 Imports System.Drawing
 Imports System.Drawing.Printing
+Imports System.Reflection
 
 ' Jobs 13, 14 and 20, printing: the run list (pdoc), the chart (chtStats.Printing) and the
-' decorations report (pdoc2, six columns; pdoc3, seven, landscape), each printed through a
-' PreviewPrintController, so its pages are images. Under Mono a preview too needs an installed
+' decorations report (pdoc2, six columns; pdoc3, seven, landscape), each shown by toolbar Preview,
+' so its pages are images; Print after a Preview goes to the printer. Under Mono a preview too needs an installed
 ' printer: stubs/printer/setup. The rows: 70 marathons of 2024 in as many Swedish places, saved
 ' by frmAdd's own AddRun.
 <TestFixture>
@@ -27,15 +28,22 @@ Public Class PrintTests
     End Sub
 
     ''' <summary>
-    ''' Toolbar Print with OK in its print dialog; doc prints through a preview controller, whose pages
-    ''' are returned. (Mono's print dialog wraps the controller it finds in one with a status dialog.)
+    ''' Toolbar Preview, its dialog closed once it has drawn; the pages it shows are returned, copied,
+    ''' as the dialog disposes them. (Mono's preview wraps its own preview controller in one with a
+    ''' status dialog.)
     ''' </summary>
-    Private Function PrintPages(doc As PrintDocument) As PreviewPageInfo()
-        Dim pc As New PreviewPrintController()
-        doc.PrintController = pc
-        AnswerNext(Sub(frm) CType(frm.AcceptButton, Button).PerformClick())
-        ClickToolbar("Print")
-        Return pc.GetPreviewPageInfo()
+    Private Function PreviewPages(doc As PrintDocument) As PreviewPageInfo()
+        Dim pages() As PreviewPageInfo = Nothing
+        AnswerNext(Sub(frm)
+                       Application.DoEvents()
+                       frm.Refresh()
+                       Dim pc As Object = doc.PrintController
+                       pc = pc.GetType().GetField("underlyingController", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pc)
+                       pages = CType(pc, PreviewPrintController).GetPreviewPageInfo().Select(Function(pg) New PreviewPageInfo(New Bitmap(pg.Image), pg.PhysicalSize)).ToArray()
+                       frm.Close()
+                   End Sub)
+        ClickToolbar("Preview")
+        Return pages
     End Function
 
     ''' <summary>
@@ -57,7 +65,22 @@ Public Class PrintTests
         Main.EnumYears(Main.sConn, Main.cboYear)
         Main.cboYear.Text = "2024"
         Assert.AreEqual(70, Main.lvwMain.Items.Count)
-        Assert.AreEqual(2, PrintPages(Main.pdoc).Length)
+        Assert.AreEqual(2, PreviewPages(Main.pdoc).Length)
+    End Sub
+
+    <Test>
+    Public Sub PrintAfterPreviewReachesThePrinter()
+        ClickTab("Running")
+        Main.EnumYears(Main.sConn, Main.cboYear)
+        Main.cboYear.Text = "2024"
+        PreviewPages(Main.pdoc)
+        Dim bolPreview As Boolean = True
+        Dim h As PrintPageEventHandler = Sub(o, e) bolPreview = Main.pdoc.PrintController.IsPreview
+        AddHandler Main.pdoc.PrintPage, h
+        AnswerNext(Sub(frm) CType(frm.AcceptButton, Button).PerformClick())
+        ClickToolbar("Print")
+        RemoveHandler Main.pdoc.PrintPage, h
+        Assert.IsFalse(bolPreview)
     End Sub
 
     <Test>
@@ -81,7 +104,7 @@ Public Class PrintTests
         ' Plakett i guld: up to 75 marathons.
         Main.lvwDecorations.Items(7).Selected = True
         Assert.AreEqual({70, 6}, {Main.lvwReport.Items.Count, Main.lvwReport.Columns.Count})
-        Assert.AreEqual(2, PrintPages(Main.pdoc2).Length)
+        Assert.AreEqual(2, PreviewPages(Main.pdoc2).Length)
     End Sub
 
     <Test>
@@ -90,7 +113,7 @@ Public Class PrintTests
         ' Vikingatrofé: 20 places, with the organizer as seventh column.
         Main.lvwDecorations.Items(13).Selected = True
         Assert.AreEqual({20, 7}, {Main.lvwReport.Items.Count, Main.lvwReport.Columns.Count})
-        Dim pages() As PreviewPageInfo = PrintPages(Main.pdoc3)
+        Dim pages() As PreviewPageInfo = PreviewPages(Main.pdoc3)
         Assert.AreEqual(1, pages.Length)
         ' The seventh column starts 680 right of the left margin of 98, past the end of the sixth.
         Assert.IsTrue(Ink(pages(0), 778, Integer.MaxValue, Function(c) c.GetBrightness() < 0.5))
