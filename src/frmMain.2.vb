@@ -211,10 +211,10 @@ Partial Public Class frmMain
             x = 60 / CSng(mtb2.Text)
             hh = Int(x)
             ' The fraction becomes seconds, rounded by the Integer assignment, e.g. 11 km/h gives
-            ' 5.4545, so 5 and 27 shows as "5:27". Seconds are not zero-padded, so 12 km/h shows
-            ' "5:0".
+            ' 5.4545, so 5 and 27 shows as "5:27". Seconds have two digits and a rounded 60 is
+            ' carried into the minutes, so 12 km/h shows "5:00".
             mm = 60 * (x - hh)
-            lbl2.Text = "km/h = " & hh & ":" & mm & " min/km"
+            lbl2.Text = "km/h = " & hh + mm \ 60 & ":" & Format(mm Mod 60, "00") & " min/km"
         Else
             lbl2.Text = "km/h ="
         End If

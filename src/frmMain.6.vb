@@ -198,8 +198,8 @@ Partial Public Class frmMain
                             ' remainder 310 - 300 = 10 becomes the seconds.
                             Dim tempx As Double = objDataReader(0) \ 60
                             Dim tempy As Double = objDataReader(0) - (60 * tempx)
-                            ' Seconds are not padded, so 302 s/km is shown as 5:2 min/km.
-                            strValue = tempx & ":" & CInt(tempy) & " min/km"
+                            ' Seconds have two digits, so 302 s/km is shown as 5:02 min/km.
+                            strValue = tempx & ":" & Format(CInt(tempy), "00") & " min/km"
                             If Not IsDBNull(objDataReader(1)) Or Not IsDBNull(objDataReader(2)) Then
                                 ' The distance is only included when a name or a date is present,
                                 ' because it sits inside the same bracket.

@@ -26,12 +26,12 @@ Public Class MainFormTests
             frm.tabMain.SelectedIndex = 4
             Raise(frm.tabMain, "Click", EventArgs.Empty)
             frm.mtb1.Text = "05:00"
-            frm.mtb2.Text = "12,0"
+            frm.mtb2.Text = "10,0"
             frm.mtb3.Text = "10"
-            frm.mtb4.Text = "00:50:00"
+            frm.mtb4.Text = "00:49:58"
             frm.mtb5.Text = "10"
             frm.mtb6.Text = "05:30"
-            Assert.AreEqual({"min/km = 12,0 km/h", "km/h = 5:0 min/km", "5:00", "00:55:00"},
+            Assert.AreEqual({"min/km = 12,0 km/h", "km/h = 6:00 min/km", "5:00", "00:55:00"},
                             {frm.lbl1.Text, frm.lbl2.Text, frm.lblTempoResult.Text, frm.lblTimeResult.Text})
         End Using
     End Sub

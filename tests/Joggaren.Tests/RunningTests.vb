@@ -86,7 +86,7 @@ Public Class RunningTests
         Assert.AreEqual({"", "2024", "2023"}, Main.cboYear.Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToArray())
         Assert.AreEqual({"2024-05-03", "Slingan", "Lidingö", "5500", "00:27:30", "5:00"}, Texts(Main.lvwMain.Items(0)))
         Assert.AreEqual({"2", "2023-09-26"}, {Main.lvwMain.Items.Count.ToString(), Main.lvwMain.Items(1).Text})
-        Assert.AreEqual("Medel: 17,8 km/pass, 01:28:45/pass, 5:0 min/km", Main.lblStats.Text)
+        Assert.AreEqual("Medel: 17,8 km/pass, 01:28:45/pass, 5:00 min/km", Main.lblStats.Text)
         Assert.AreEqual({"2 st.", "35,5 km"}, {Main.ssMain.Items(2).Text, Main.ssMain.Items(4).Text})
     End Sub
 
@@ -269,6 +269,7 @@ Public Class RunningTests
 
     <Test>
     Public Sub AverageLineFollowsTheFilters()
+        AddRun(0, #5/5/2024#, "Tempomilen", "10000", "0:50:20")
         AddFourRunsAndRestart()
         Main.cboYear.SelectedIndex = 0
         Main.cboListRace.SelectedIndex = 1
@@ -277,6 +278,11 @@ Public Class RunningTests
         Main.txtName.Text = "ingen"
         TypingPauses()
         Assert.AreEqual({"|0 st.|0 km", ""}, {Listed(), Main.lblStats.Text})
+        Main.cboListRace.SelectedIndex = 0
+        Main.txtName.Text = "tempo"
+        TypingPauses()
+        ' 302 s/km.
+        Assert.AreEqual("Medel: 10 km/pass, 00:50:20/pass, 5:02 min/km", Main.lblStats.Text)
     End Sub
 
     <Test>
