@@ -88,6 +88,8 @@ Public Class RunningTests
         Assert.AreEqual({"2", "2023-09-26"}, {Main.lvwMain.Items.Count.ToString(), Main.lvwMain.Items(1).Text})
         Assert.AreEqual("Medel: 17,8 km/pass, 01:28:45/pass, 5:00 min/km", Main.lblStats.Text)
         Assert.AreEqual({"2 st.", "35,5 km"}, {Main.ssMain.Items(2).Text, Main.ssMain.Items(4).Text})
+        ' A new race offers the races run before (EnumNames: Race = True).
+        Assert.AreEqual({"", "Lidingöloppet"}, OpenAdd(1).cboRoute.Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToArray())
     End Sub
 
     <Test>
