@@ -241,13 +241,8 @@ Partial Public Class frmMain
                     ' = 10.0.
                     Dim kmTot As Decimal = Math.Round(CDec(lRunCount / (1000 * lTotalDistance)), 1)
                     Dim pace As String = FormatSecondsToTime(iTotalTime / lTotalDistance)
-                    ' This is the whole minutes per km, e.g. 9300 s over 30000 m gives 155 / 30 =
-                    ' 5.1667, so 5.
-                    Dim minutesPerKilometer As Decimal = Int((iTotalTime / 60) / (lRunCount / 1000))
-                    ' The fraction of a minute becomes seconds, e.g. 0.1667 * 60 rounds to 10, so
-                    ' the label shows 5:10 min/km; a rounded 60 is carried into the minutes.
-                    Dim secondsPerKilometer As Decimal = Math.Round(CDec(60 * (((iTotalTime / 60) / (lRunCount / 1000)) - Int((iTotalTime / 60) / (lRunCount / 1000)))), 0)
-                    lblStats.Text = "Medel: " & kmTot & " km/pass, " & pace & "/pass, " & minutesPerKilometer + secondsPerKilometer \ 60 & ":" & Format(secondsPerKilometer Mod 60, "00") & " min/km"
+                    ' The pace over all listed runs, e.g. 9300 s over 30000 m gives 5:10 min/km.
+                    lblStats.Text = "Medel: " & kmTot & " km/pass, " & pace & "/pass, " & FormatSpeedToPace(iTotalTime, lRunCount) & " min/km"
                 Else
                     lblStats.Text = ""
                 End If

@@ -202,19 +202,11 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mtb2_TextChanged(sender As Object, e As System.EventArgs) Handles mtb2.TextChanged
-        Dim hh, mm As Integer
-        Dim x As Single
-
         If IsNumeric(mtb2.Text) Then
-            ' Minutes per km is 60 divided by km/h. Text that is not numeric is caught by the
-            ' IsNumeric test above.
-            x = 60 / CSng(mtb2.Text)
-            hh = Int(x)
-            ' The fraction becomes seconds, rounded by the Integer assignment, e.g. 11 km/h gives
-            ' 5.4545, so 5 and 27 shows as "5:27". Seconds have two digits and a rounded 60 is
-            ' carried into the minutes, so 12 km/h shows "5:00".
-            mm = 60 * (x - hh)
-            lbl2.Text = "km/h = " & hh + mm \ 60 & ":" & Format(mm Mod 60, "00") & " min/km"
+            ' Seconds per km is 3600 divided by km/h. Text that is not numeric is caught by the
+            ' IsNumeric test above. For example, 11 km/h gives 327.27 s, shown as "5:27", and 12
+            ' km/h as "5:00".
+            lbl2.Text = "km/h = " & FormatSpeedToPace(3600 / CSng(mtb2.Text), 1000) & " min/km"
         Else
             lbl2.Text = "km/h ="
         End If

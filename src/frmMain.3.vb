@@ -433,9 +433,8 @@ Partial Public Class frmMain
             ' gives 25.5 / 5 = 5.1, shown as "5:06". Any part that is not numeric counts as zero.
             fTempo = ((iH * 60) + iM + iSec / 60) / CSng(sDistance)
 
-            ' Rounded to whole seconds first, so 4.9967 (4:59.8) is shown as "5:00".
-            Dim iTempo As Integer = CInt(fTempo * 60)
-            lblTempoResult.Text = CStr(iTempo \ 60) & ":" & Format(iTempo Mod 60, "00")
+            ' Whole seconds per km, so 4.9967 (4:59.8) is shown as "5:00".
+            lblTempoResult.Text = FormatSpeedToPace(fTempo * 60, 1000)
 
         End If
 

@@ -194,12 +194,8 @@ Partial Public Class frmMain
                     If objDataReader.HasRows Then
                         objDataReader.Read()
                         If Not IsDBNull(objDataReader(0)) Then
-                            ' Integer division gives whole minutes, so 310 \ 60 = 5 and the
-                            ' remainder 310 - 300 = 10 becomes the seconds.
-                            Dim tempx As Double = objDataReader(0) \ 60
-                            Dim tempy As Double = objDataReader(0) - (60 * tempx)
-                            ' Seconds have two digits, so 302 s/km is shown as 5:02 min/km.
-                            strValue = tempx & ":" & Format(CInt(tempy), "00") & " min/km"
+                            ' Tempo is seconds per km, so 302 s/km is shown as 5:02 min/km.
+                            strValue = FormatSpeedToPace(objDataReader(0), 1000) & " min/km"
                             If Not IsDBNull(objDataReader(1)) Or Not IsDBNull(objDataReader(2)) Then
                                 ' The distance is only included when a name or a date is present,
                                 ' because it sits inside the same bracket.
