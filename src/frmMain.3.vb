@@ -433,8 +433,9 @@ Partial Public Class frmMain
             ' gives 25.5 / 5 = 5.1, shown as "5:06". Any part that is not numeric counts as zero.
             fTempo = ((iH * 60) + iM + iSec / 60) / CSng(sDistance)
 
-            ' Whole seconds per km, so 4.9967 (4:59.8) is shown as "5:00".
-            lblTempoResult.Text = FormatSpeedToPace(fTempo * 60, 1000)
+            ' Rounded to whole seconds first, so 4.9967 (4:59.8) is shown as "5:00" and not "4:60".
+            fTempo = Math.Round(fTempo * 60) / 60
+            lblTempoResult.Text = CStr(Int(fTempo)) & ":" & Format(60 * (fTempo - Int(fTempo)), "00")
 
         End If
 

@@ -27,12 +27,17 @@ Public Class MainFormTests
             Raise(frm.tabMain, "Click", EventArgs.Empty)
             frm.mtb1.Text = "05:00"
             frm.mtb2.Text = "10,0"
+            ' The distance typed key by key: "0" alone comes first.
+            frm.mtb4.Text = "00:02:30"
+            frm.mtb3.Text = "0"
+            frm.mtb3.Text = "0,5"
+            Dim strHalfKm As String = frm.lblTempoResult.Text
             frm.mtb3.Text = "10"
             frm.mtb4.Text = "00:49:58"
             frm.mtb5.Text = "10"
             frm.mtb6.Text = "05:30"
-            Assert.AreEqual({"min/km = 12,0 km/h", "km/h = 6:00 min/km", "5:00", "00:55:00"},
-                            {frm.lbl1.Text, frm.lbl2.Text, frm.lblTempoResult.Text, frm.lblTimeResult.Text})
+            Assert.AreEqual({"min/km = 12,0 km/h", "km/h = 6:00 min/km", "5:00", "5:00", "00:55:00"},
+                            {frm.lbl1.Text, frm.lbl2.Text, strHalfKm, frm.lblTempoResult.Text, frm.lblTimeResult.Text})
         End Using
     End Sub
 
