@@ -427,7 +427,7 @@ Partial Public Class frmMain
                                         Else
                                             .SubItems.Add("")
                                         End If
-                                        .SubItems.Add(dr("Location"))
+                                        .SubItems.Add(dr("Location").ToString)
                                         If Not IsDBNull(dr("Distance")) Then
                                             .SubItems.Add(dr("Distance"))
                                         Else

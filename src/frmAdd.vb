@@ -100,7 +100,8 @@ Public Class frmAdd
             Next
         End If
 
-        AddRun(frmMain.sConn, Me.cboRoute.Text, Me.cboLocation.Text, CShort(Me.cboType.SelectedIndex), intTime, dDate, Me.txtDistance.Text, Me.cboCountries.Text, Me.cboDivision.Text, Me.txtDivisionPosition.Text, Me.txtOverallPosition.Text, Me.txtComment.Text, Me.txtHiddenComment.Text, Me.txtImagePath.Text, Me.txtThumbnailPath.Text, Me.txtUrl.Text, dgTime, Me.cboOrganizer.Text, Me.chkVirtual.Checked)
+        ' A failed insert keeps the form open with what was entered.
+        If Not AddRun(frmMain.sConn, Me.cboRoute.Text, Me.cboLocation.Text, CShort(Me.cboType.SelectedIndex), intTime, dDate, Me.txtDistance.Text, Me.cboCountries.Text, Me.cboDivision.Text, Me.txtDivisionPosition.Text, Me.txtOverallPosition.Text, Me.txtComment.Text, Me.txtHiddenComment.Text, Me.txtImagePath.Text, Me.txtThumbnailPath.Text, Me.txtUrl.Text, dgTime, Me.cboOrganizer.Text, Me.chkVirtual.Checked) Then Exit Sub
 
         ' The year list is only rebuilt when the saved run's year is missing from it.
         If Not YearExistsInCombobox(Year(CDate(dDate)).ToString, frmMain.cboYear) Then
@@ -111,7 +112,7 @@ Public Class frmAdd
         frmMain.ListShoes(frmMain.sConn, frmMain.lvwShoes, frmMain.chkShowOnlyActiveShoes.Checked)
 
         ' strActivityID is filled by whoever opens this form. When it is set, the source activity
-        ' is marked with status 1, but only after the insert has been attempted.
+        ' is marked with status 1, but only after the insert has succeeded.
         If Len(Me.strActivityID) > 0 Then
             SetActivityStatus(frmMain.sConn, Me.strActivityID, 1)
         End If
@@ -210,8 +211,8 @@ Public Class frmAdd
         Call CheckFields()
     End Sub
 
-    Private Sub AddRun(ByVal strConn As String, ByVal strName As String, ByVal strLocation As String, ByVal intRace As Int16, ByVal intTime As Integer, ByVal dDate As String, ByVal strDistance As String, ByVal strCountry As String, ByVal strDivision As String, ByVal strDivisionPosition As String, ByVal strOverallPosition As String, ByVal strComment As String, ByVal strHiddenComment As String, ByVal strImagePath As String, ByVal strThumbnailPath As String, ByVal strUrl As String, ByVal intShoes As Integer, ByVal strOrganizer As String, ByVal bolVirtualRace As Boolean)
-        If Len(strConn) = 0 Then Exit Sub
+    Private Function AddRun(ByVal strConn As String, ByVal strName As String, ByVal strLocation As String, ByVal intRace As Int16, ByVal intTime As Integer, ByVal dDate As String, ByVal strDistance As String, ByVal strCountry As String, ByVal strDivision As String, ByVal strDivisionPosition As String, ByVal strOverallPosition As String, ByVal strComment As String, ByVal strHiddenComment As String, ByVal strImagePath As String, ByVal strThumbnailPath As String, ByVal strUrl As String, ByVal intShoes As Integer, ByVal strOrganizer As String, ByVal bolVirtualRace As Boolean) As Boolean
+        If Len(strConn) = 0 Then Exit Function
 
         Dim objOleDbConn As New OleDb.OleDbConnection
         Dim objOleDbCmd As OleDb.OleDbCommand
@@ -247,6 +248,7 @@ Public Class frmAdd
 
             Try
                 objOleDbCmd.ExecuteNonQuery()
+                AddRun = True
             Catch ex As OleDb.OleDbException
                 MessageBox.Show(ex.Message, "AddRun")
             End Try
@@ -255,7 +257,7 @@ Public Class frmAdd
             objOleDbConn.Close()
         End If
         objOleDbConn.Dispose()
-    End Sub
+    End Function
 
     Private Sub CheckFields()
         If IsNumeric(Me.txtDistance.Text) Then
@@ -286,7 +288,7 @@ Public Class frmAdd
             objOleDbCmd = New OleDb.OleDbCommand
             objOleDbCmd.Connection = objOleDbConn
 
-            objOleDbCmd.CommandText = "SELECT * FROM Running WHERE [Date] = #" & dtActivity.ToShortDateString & "# AND Distance BETWEEN " & CInt(strDistance) - 10 & " AND " & CInt(strDistance) + 10
+            objOleDbCmd.CommandText = "SELECT * FROM Running WHERE [Date] = #" & dtActivity.ToString("yyyy-MM-dd") & "# AND Distance BETWEEN " & CInt(strDistance) - 10 & " AND " & CInt(strDistance) + 10
 
             Try
                 objOleDbDataReader = objOleDbCmd.ExecuteReader()

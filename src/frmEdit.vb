@@ -44,13 +44,14 @@ Public Class frmEdit
             If IsNumeric(cboSeconds.Text) Then iSeconds = CInt(cboSeconds.Text)
             If IsNumeric(cboMinutes.Text) Then iSeconds = iSeconds + 60 * CInt(cboMinutes.Text)
             If IsNumeric(cboHours.Text) Then iSeconds = iSeconds + 3600 * CInt(cboHours.Text)
-            UpdateRun(frmMain.sConn, _
+            ' A failed update keeps the dialog open, and the list row as it was.
+            If Not UpdateRun(frmMain.sConn, _
                     frmMain.lvwMain.SelectedItems(0).Tag.ToString, _
                     cboRoute.Text, _
                     cboLocation.Text, _
                     txtDistance.Text, _
                     iSeconds, _
-                    dtp.Value.ToShortDateString, _
+                    dtp.Value.ToString("yyyy-MM-dd"), _
                     cboCountries.Text, _
                     cboDivision.Text, _
                     txtDivisionPosition.Text, _
@@ -63,7 +64,7 @@ Public Class frmEdit
                     cboType.SelectedIndex, _
                     CStr(txtShoes.Tag), _
                     cboOrganizer.Text, _
-                    chkVirtual.Checked)
+                    chkVirtual.Checked) Then Exit Sub
             ' Columns 0 to 5 of the main list are date, route, location, distance, time and pace,
             ' and must stay in that order.
             frmMain.lvwMain.SelectedItems(0).Text = _
@@ -77,7 +78,7 @@ Public Class frmEdit
             frmMain.lvwMain.SelectedItems(0).SubItems(4).Text = _
                 modGeneral.FormatSecondsToTime(iSeconds)
             frmMain.lvwMain.SelectedItems(0).SubItems(5).Text = _
-                modGeneral.FormatSpeedToPace(iSeconds, CInt(txtDistance.Text))
+                If(IsNumeric(txtDistance.Text), modGeneral.FormatSpeedToPace(iSeconds, CInt(txtDistance.Text)), "")
             ' The shoe overview is refreshed because the run's shoe may have changed.
             frmMain.ListShoes(frmMain.sConn, frmMain.lvwShoes, _
                             frmMain.chkShowOnlyActiveShoes.Checked)
@@ -343,7 +344,7 @@ Public Class frmEdit
         ResizeCommon()
     End Sub
 
-    Private Sub UpdateRun(ByVal strConn As String, ByVal sID As String, ByVal sName As String, _
+    Private Function UpdateRun(ByVal strConn As String, ByVal sID As String, ByVal sName As String, _
                         ByVal sLocation As String, ByVal sDistance As String, _
                         ByVal iTime As Integer, _
                         ByVal sDate As String, ByVal sCountry As String, _
@@ -352,7 +353,7 @@ Public Class frmEdit
                         ByVal strHiddenComment As String, ByVal strImagePath As String, _
                         ByVal strThumbnailPath As String, ByVal strUrl As String, _
                         ByVal iRace As Integer, ByVal strShoesID As String, _
-                        ByVal strOrganizer As String, ByVal bolVirtualRace As Boolean)
+                        ByVal strOrganizer As String, ByVal bolVirtualRace As Boolean) As Boolean
         Dim cnSQL As New OleDbConnection
         Dim cmdSend As OleDbCommand
 
@@ -392,8 +393,8 @@ Public Class frmEdit
         If sDate.Length = 0 Then
             sqlDate = "NULL"
         Else
-            ' The date is inlined between # signs and takes no parameter slot. Its text is the
-            ' current culture's short date string.
+            ' The date is inlined between # signs and takes no parameter slot. Its text is
+            ' year-month-day, which reads the same under every regional setting.
             sqlDate = "#" & sDate & "#"
         End If
 
@@ -497,6 +498,7 @@ Public Class frmEdit
 
             Try
                 cmdSend.ExecuteNonQuery()
+                UpdateRun = True
             Catch ex As OleDbException
                 MessageBox.Show(ex.Message, "UpdateRun")
             End Try
@@ -505,7 +507,7 @@ Public Class frmEdit
             cnSQL.Close()
         End If
         cnSQL.Dispose()
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Parses with the invariant culture and returns a Double on success, e.g. "12" gives 12.0.

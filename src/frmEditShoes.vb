@@ -65,7 +65,7 @@ Public Class frmEditShoes
             cmdJogg.Connection = conJogg
             ' An empty comment is stored as NULL, not as an empty string.
             objComment = IIf(Len(strComment) > 0, strComment, DBNull.Value)
-            strActive = IIf(bolActive, "-1", "NULL") ' -1 = true, 0 = false
+            strActive = IIf(bolActive, "-1", "0") ' -1 = true, 0 = false
             cmdJogg.CommandText = "UPDATE Shoes SET Description = ?, Comment = ?, " & "Active = " & strActive & " WHERE ID = " & strID
             ' OleDb binds "?" by position, so the name must be added before the comment, matching
             ' their order in CommandText.

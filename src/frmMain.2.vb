@@ -202,10 +202,10 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mtb2_TextChanged(sender As Object, e As System.EventArgs) Handles mtb2.TextChanged
-        If IsNumeric(mtb2.Text) Then
-            ' Seconds per km is 3600 divided by km/h. Text that is not numeric is caught by the
-            ' IsNumeric test above. For example, 11 km/h gives 327.27 s, shown as "5:27", and 12
-            ' km/h as "5:00".
+        If IsNumeric(mtb2.Text) AndAlso CSng(mtb2.Text) > 0 Then
+            ' Seconds per km is 3600 divided by km/h. Text that is not numeric, and a speed of 0,
+            ' are caught by the test above. For example, 11 km/h gives 327.27 s, shown as "5:27",
+            ' and 12 km/h as "5:00".
             lbl2.Text = "km/h = " & FormatSpeedToPace(3600 / CSng(mtb2.Text), 1000) & " min/km"
         Else
             lbl2.Text = "km/h ="
@@ -300,15 +300,17 @@ Partial Public Class frmMain
             yPos = yPos + fntText.Height
 
             ' The row is drawn before this check, so the row that crosses the limit still prints
-            ' on this page. The page height is a fixed value, and only the bottom margin comes
-            ' from the page settings.
-            If yPos > (1169.291338582677 - e.PageSettings.Margins.Bottom) Then
+            ' on this page. The limit is the bottom margin of the page in use, and a new page is
+            ' asked for only while rows remain.
+            If yPos > e.MarginBounds.Bottom AndAlso iRow < lvwMain.Items.Count Then
                 ' Setting HasMorePages makes the print engine call PrintPage again, and iRow
                 ' already points at the next unprinted row.
                 e.HasMorePages = True
                 Exit For
             End If
         Next
+        fntText.Dispose()
+        fntHeader.Dispose()
     End Sub
 
     Private Sub pdoc2_BeginPrint(sender As Object, e As System.Drawing.Printing.PrintEventArgs) Handles pdoc2.BeginPrint
@@ -363,11 +365,13 @@ Partial Public Class frmMain
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(5).Text, fntText, Brushes.Black, xPos, yPos)
             yPos = yPos + fntText.Height
 
-            If yPos > (1169.291338582677 - e.PageSettings.Margins.Bottom) Then
+            If yPos > e.MarginBounds.Bottom AndAlso iRow < lvwReport.Items.Count Then
                 e.HasMorePages = True
                 Exit For
             End If
         Next
+        fntText.Dispose()
+        fntHeader.Dispose()
     End Sub
 
     Private Sub pdoc3_BeginPrint(sender As Object, e As System.Drawing.Printing.PrintEventArgs) Handles pdoc3.BeginPrint
@@ -430,11 +434,13 @@ Partial Public Class frmMain
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(6).Text, fntText, Brushes.Black, xPos, yPos)
             yPos = yPos + fntText.Height
 
-            If yPos > (1169.291338582677 - e.PageSettings.Margins.Bottom) Then
+            If yPos > e.MarginBounds.Bottom AndAlso iRow < lvwReport.Items.Count Then
                 e.HasMorePages = True
                 Exit For
             End If
         Next
+        fntText.Dispose()
+        fntHeader.Dispose()
     End Sub
 
     Private Sub rbAll_CheckedChanged(sender As Object, e As System.EventArgs) Handles rbAll.CheckedChanged

@@ -292,7 +292,7 @@ Partial Public Class frmMain
             Case "Delete"
                 Select Case tabMain.SelectedIndex
                     Case 0
-                        If lvwMain.Items.Count > 0 Then
+                        If lvwMain.SelectedItems.Count = 1 Then
                             If MsgBox(My.Resources.strDeletePrompt, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, My.Resources.strDelete) = MsgBoxResult.Yes Then
                                 ' The item's Tag holds the row's database ID. The row is deleted
                                 ' from the database before the list item is removed.

@@ -92,14 +92,15 @@ Partial Public Class frmMain
                     cboChartYear.Visible = True
                     ' Distance is divided by 1000 to give km, so 42195 becomes 42.195. A month
                     ' with no joined run has a null Distance, which counts as 0. Grouping by
-                    ' merge_date gives one row per month.
+                    ' merge_date gives one row per month. The type filter is part of the join,
+                    ' so a month with no run of the type is kept as well.
                     cmdc_Local.CommandText = "SELECT Switch(MONTH(m.merge_date) = 1, 'Januari', MONTH(m.merge_date) = 2, 'Februari', MONTH(m.merge_date) = 3, 'Mars', " &
                         "MONTH(m.merge_date) = 4, 'April', MONTH(m.merge_date) = 5, 'Maj', MONTH(m.merge_date) = 6, 'Juni', " &
                         "MONTH(m.merge_date) = 7, 'Juli', MONTH(m.merge_date) = 8, 'Augusti', MONTH(m.merge_date) = 9, 'September', " &
                         "MONTH(m.merge_date) = 10, 'Oktober', MONTH(m.merge_date) = 11, 'November', MONTH(m.merge_date) = 12, 'December') AS x, " &
                         "SUM(IIF(ISNULL(r.Distance), 0, r.Distance / 1000)) AS y
                 FROM (" & sqlMonthsCurrent & ") AS m
-                LEFT JOIN Running r ON MONTH(m.merge_date) = MONTH(r.Date) AND YEAR(m.merge_date) = YEAR(r.Date) WHERE " & sqlCommand & " GROUP BY m.merge_date"
+                LEFT JOIN Running r ON MONTH(m.merge_date) = MONTH(r.Date) AND YEAR(m.merge_date) = YEAR(r.Date) AND " & sqlCommand & " GROUP BY m.merge_date"
 
                     If IsNumeric(strYearPrev) Then
                         cmdp_Local.CommandText = "SELECT Switch(MONTH(m.merge_date) = 1, 'Januari', MONTH(m.merge_date) = 2, 'Februari', MONTH(m.merge_date) = 3, 'Mars', " &
@@ -108,7 +109,7 @@ Partial Public Class frmMain
                             "MONTH(m.merge_date) = 10, 'Oktober', MONTH(m.merge_date) = 11, 'November', MONTH(m.merge_date) = 12, 'December') AS x, " &
                             "SUM(IIF(ISNULL(r.Distance), 0, r.Distance / 1000)) AS y
                     FROM (" & sqlMonthsPrevious & ") AS m
-                    LEFT JOIN Running r ON MONTH(m.merge_date) = MONTH(r.Date) AND YEAR(m.merge_date) = YEAR(r.Date) WHERE " & sqlCommand & " GROUP BY m.merge_date"
+                    LEFT JOIN Running r ON MONTH(m.merge_date) = MONTH(r.Date) AND YEAR(m.merge_date) = YEAR(r.Date) AND " & sqlCommand & " GROUP BY m.merge_date"
                     End If
                 Case 1
                     cboChartYear.Visible = False

@@ -47,7 +47,11 @@ Partial Public Class frmMain
         'Open connection to the database
         objConn = New OleDbConnection
         objConn.ConnectionString = strConn
-        objConn.Open()
+        Try
+            objConn.Open()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "GetStatistics")
+        End Try
         ' All queries share this single open connection. The command is disposed and the
         ' connection closed only when the open succeeded.
         If objConn.State = ConnectionState.Open Then
@@ -58,7 +62,7 @@ Partial Public Class frmMain
             objCommand.Connection = objConn
             ' The window 42195 to 42600 m also counts courses measured slightly long. If several
             ' runs share the minimum time, only the first row returned is shown.
-            objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 42195 AND 42600" & strWhere & ")"
+            objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 42195 AND 42600" & strWhere & ")" & strWhere
             Try
                 Dim objDataReader As OleDbDataReader
                 objDataReader = objCommand.ExecuteReader()
@@ -95,7 +99,7 @@ Partial Public Class frmMain
                 End If
 
                 'Get fastest halfmarathon...
-                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 21097 AND 21300" & strWhere & ")"
+                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 21097 AND 21300" & strWhere & ")" & strWhere
                 objDataReader = objCommand.ExecuteReader()
                 If Not objDataReader.IsClosed Then
                     If objDataReader.HasRows Then
@@ -126,7 +130,7 @@ Partial Public Class frmMain
                 End If
 
                 'Get fastest 10 km
-                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 10000 AND 10100" & strWhere & ")"
+                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 10000 AND 10100" & strWhere & ")" & strWhere
                 objDataReader = objCommand.ExecuteReader()
                 If Not objDataReader.IsClosed Then
                     If objDataReader.HasRows Then
@@ -157,7 +161,7 @@ Partial Public Class frmMain
                 End If
 
                 'Get fastest 5 km
-                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 5000 AND 5100" & strWhere & ")"
+                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 5000 AND 5100" & strWhere & ")" & strWhere
                 objDataReader = objCommand.ExecuteReader()
                 If Not objDataReader.IsClosed Then
                     If objDataReader.HasRows Then
@@ -188,7 +192,7 @@ Partial Public Class frmMain
                 End If
 
                 'Get fastest tempo run...
-                objCommand.CommandText = "SELECT ([Time] / (Distance / 1000)) AS Tempo, [Name], [Date], Distance FROM Running WHERE [Time] / Distance = (SELECT MIN([Time] / Distance) FROM Running WHERE 1 = 1" & strWhere & ")"
+                objCommand.CommandText = "SELECT ([Time] / (Distance / 1000)) AS Tempo, [Name], [Date], Distance FROM Running WHERE [Time] / Distance = (SELECT MIN([Time] / Distance) FROM Running WHERE 1 = 1" & strWhere & ")" & strWhere
                 objDataReader = objCommand.ExecuteReader()
                 If Not objDataReader.IsClosed Then
                     If objDataReader.HasRows Then
@@ -222,7 +226,7 @@ Partial Public Class frmMain
                 End If
 
                 'Get longest run...
-                objCommand.CommandText = "SELECT Distance, [Name], [Date] FROM Running WHERE Distance = (SELECT MAX(Distance) FROM Running WHERE 1 = 1" & strWhere & ")"
+                objCommand.CommandText = "SELECT Distance, [Name], [Date] FROM Running WHERE Distance = (SELECT MAX(Distance) FROM Running WHERE 1 = 1" & strWhere & ")" & strWhere
                 objDataReader = objCommand.ExecuteReader()
                 If Not objDataReader.IsClosed Then
                     If objDataReader.HasRows Then
@@ -370,9 +374,9 @@ Partial Public Class frmMain
                 Dim tr As New StreamReader(res.GetResponseStream())
                 'Read string from stream
                 Dim strUpdateVersion = tr.ReadToEnd()
-                ' The versions are compared as strings, so the downloaded text must use the same
-                ' format as ProductVersion for the order to hold.
-                bolIsLatest = (Application.ProductVersion >= strUpdateVersion)
+                ' The versions are compared part by part as numbers, so 1.0.10 is newer than 1.0.9
+                ' and a line break after the downloaded text does not count.
+                bolIsLatest = (New Version(Application.ProductVersion) >= New Version(strUpdateVersion.Trim()))
                 tr.Dispose()
             End If
 
@@ -666,7 +670,7 @@ Partial Public Class frmMain
                                 ' still line up with their columns.
                                 itemX.SubItems.Add("")
                             End If
-                            itemX.SubItems.Add(objDataReader("Location"))
+                            itemX.SubItems.Add(objDataReader("Location").ToString)
 
                             If Not IsDBNull(objDataReader("Distance")) Then
                                 itemX.SubItems.Add(objDataReader("Distance"))
@@ -685,7 +689,7 @@ Partial Public Class frmMain
                             Else
                                 itemX.SubItems.Add("")
                             End If
-                            itemX.SubItems.Add(objDataReader("Country"))
+                            itemX.SubItems.Add(objDataReader("Country").ToString)
 
                         Loop
 

@@ -65,7 +65,11 @@ Public Class frmNewAim
             ' Koppling finns
             Dim myConnection As New OleDbConnection
             myConnection.ConnectionString = strConn
-            myConnection.Open()
+            Try
+                myConnection.Open()
+            Catch ex As OleDbException
+                MessageBox.Show(ex.Message, "AddAim")
+            End Try
             If myConnection.State = ConnectionState.Open Then
                 Dim myCommand As OleDbCommand = New OleDbCommand
                 myCommand.Connection = myConnection

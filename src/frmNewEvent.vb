@@ -87,7 +87,11 @@ Public Class frmNewEvent
 
             oConn = New System.Data.OleDb.OleDbConnection
             oConn.ConnectionString = strConn
-            oConn.Open()
+            Try
+                oConn.Open()
+            Catch oEx As System.Data.OleDb.OleDbException
+                MessageBox.Show(oEx.Message, "AddEvent")
+            End Try
             If oConn.State = ConnectionState.Open Then
                 oCmd = New System.Data.OleDb.OleDbCommand()
                 oCmd.Connection = oConn

@@ -79,5 +79,7 @@ Public Class frmUpdate
         Catch ex As Exception
             lblStatus.Text = ex.Message
         End Try
+        ' A failed download puts the running program back from its backup.
+        If Not File.Exists(Application.ExecutablePath) Then File.Move(Application.ExecutablePath & ".old", Application.ExecutablePath)
     End Sub
 End Class

@@ -36,12 +36,11 @@ Module modXML
                                 For Each nnn As XmlNode In nn
                                     Select Case (nnn.Name)
                                         Case "TotalTimeSeconds"
-                                            ' The point is swapped for a comma before the implicit
-                                            ' conversion to Single, which parses with the current
-                                            ' culture.
-                                            sngTotalTimeSeconds = sngTotalTimeSeconds + (nn.Item("TotalTimeSeconds").InnerText.Replace(".", ","))
+                                            ' The file writes its numbers with a decimal point, so
+                                            ' they are read with the invariant culture.
+                                            sngTotalTimeSeconds = sngTotalTimeSeconds + Single.Parse(nn.Item("TotalTimeSeconds").InnerText, Globalization.CultureInfo.InvariantCulture)
                                         Case "DistanceMeters"
-                                            sngDistanceMeters = sngDistanceMeters + (nn.Item("DistanceMeters").InnerText.Replace(".", ","))
+                                            sngDistanceMeters = sngDistanceMeters + Single.Parse(nn.Item("DistanceMeters").InnerText, Globalization.CultureInfo.InvariantCulture)
                                     End Select
                                 Next
                         End Select

@@ -2,7 +2,10 @@
 ' a file name and its OK button, a message box the button of the given text (Mono's message box says Yes, No, OK).
 Friend Module Dialogs
 
-    Friend Sub AnswerNext(answer As Action(Of Form))
+    ''' <summary>
+    ''' The timer that waits for the dialog is returned: it stays enabled until a dialog opens.
+    ''' </summary>
+    Friend Function AnswerNext(answer As Action(Of Form)) As Timer
         Dim tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick, Sub()
                                  Dim frm As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
@@ -11,7 +14,8 @@ Friend Module Dialogs
                                  answer(frm)
                              End Sub
         tmr.Start()
-    End Sub
+        Return tmr
+    End Function
 
     Friend Sub AnswerFile(strFile As String)
         AnswerNext(Sub(frm)
@@ -20,8 +24,8 @@ Friend Module Dialogs
                    End Sub)
     End Sub
 
-    Friend Sub AnswerButton(strText As String)
-        AnswerNext(Sub(frm) frm.Controls.OfType(Of Button)().First(Function(b) b.Text = strText).PerformClick())
-    End Sub
+    Friend Function AnswerButton(strText As String) As Timer
+        Return AnswerNext(Sub(frm) frm.Controls.OfType(Of Button)().First(Function(b) b.Text = strText).PerformClick())
+    End Function
 
 End Module

@@ -11,15 +11,24 @@ Public Class ImportTests
         Return strFile
     End Function
 
-    <Test>
-    Public Sub ImportFillsDistanceTimeAndDate()
-        Using frm As New frmAdd()
-            ReadXML(WriteTcx("<TrainingCenterDatabase xmlns=""http://www.garmin.com/xmlschemas/TrainingCenterDatabase/v2"">"),
-                    frm.txtDistance, frm.cboHours, frm.cboMinutes, frm.cboSeconds, frm.dtp)
-            Assert.AreEqual("10101", frm.txtDistance.Text)
-            Assert.AreEqual({"1", "5", "25"}, {frm.cboHours.Text, frm.cboMinutes.Text, frm.cboSeconds.Text})
-            Assert.AreEqual(New Date(2024, 5, 3), frm.dtp.Value.ToUniversalTime().Date)
-        End Using
+    ''' <summary>
+    ''' Under the Swedish settings, and under settings with a decimal point.
+    ''' </summary>
+    <TestCase("sv-SE"), TestCase("en-US")>
+    Public Sub ImportFillsDistanceTimeAndDate(strCulture As String)
+        Dim ciBefore As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(strCulture)
+        Try
+            Using frm As New frmAdd()
+                ReadXML(WriteTcx("<TrainingCenterDatabase xmlns=""http://www.garmin.com/xmlschemas/TrainingCenterDatabase/v2"">"),
+                        frm.txtDistance, frm.cboHours, frm.cboMinutes, frm.cboSeconds, frm.dtp)
+                Assert.AreEqual("10101", frm.txtDistance.Text)
+                Assert.AreEqual({"1", "5", "25"}, {frm.cboHours.Text, frm.cboMinutes.Text, frm.cboSeconds.Text})
+                Assert.AreEqual(New Date(2024, 5, 3), frm.dtp.Value.ToUniversalTime().Date)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ciBefore
+        End Try
     End Sub
 
     <Test>

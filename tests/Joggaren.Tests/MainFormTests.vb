@@ -26,6 +26,8 @@ Public Class MainFormTests
             frm.tabMain.SelectedIndex = 4
             Raise(frm.tabMain, "Click", EventArgs.Empty)
             frm.mtb1.Text = "05:00"
+            frm.mtb2.Text = "00,0"
+            Dim strStill As String = frm.lbl2.Text
             frm.mtb2.Text = "10,0"
             ' The distance typed key by key: "0" alone comes first.
             frm.mtb4.Text = "00:02:30"
@@ -36,8 +38,8 @@ Public Class MainFormTests
             frm.mtb4.Text = "00:49:58"
             frm.mtb5.Text = "10"
             frm.mtb6.Text = "05:30"
-            Assert.AreEqual({"min/km = 12,0 km/h", "km/h = 6:00 min/km", "5:00", "5:00", "00:55:00"},
-                            {frm.lbl1.Text, frm.lbl2.Text, strHalfKm, frm.lblTempoResult.Text, frm.lblTimeResult.Text})
+            Assert.AreEqual({"min/km = 12,0 km/h", "km/h =", "km/h = 6:00 min/km", "5:00", "5:00", "00:55:00"},
+                            {frm.lbl1.Text, strStill, frm.lbl2.Text, strHalfKm, frm.lblTempoResult.Text, frm.lblTimeResult.Text})
         End Using
     End Sub
 

@@ -111,6 +111,14 @@ Public Class RunningTests
         frm.cmdOK.PerformClick()
         Assert.IsTrue(frm.Visible)
         Assert.AreEqual(2, Rows("SELECT * FROM Running").Count)
+
+        ' A distance written with a space is refused by the database: the form stays open with it.
+        frm.cboCountries.Text = ""
+        frm.txtDistance.Text = "5 000"
+        AnswerButton("OK")
+        frm.cmdOK.PerformClick()
+        Assert.AreEqual({"True", "5 000"}, {frm.Visible.ToString(), frm.txtDistance.Text})
+        Assert.AreEqual(2, Rows("SELECT * FROM Running").Count)
     End Sub
 
     <Test>
@@ -196,6 +204,13 @@ Public Class RunningTests
         Assert.AreEqual({"2024-05-03", "Slingan", "Lidingö", "6000", "00:30:30", "5:05"}, Texts(Main.lvwMain.Items(0)))
         Assert.AreEqual(New Object() {6000, 1830, "tungt", 2}, Rows("SELECT Distance, [Time], Comment, Shoes FROM Running")(0).ItemArray)
         Assert.IsTrue(Main.Enabled)
+        ' Saved again with the distance cleared: none is stored, and the row shows no pace.
+        Dim frmAgain As frmEdit = Joggaren.My.MyProject.Forms.frmEdit
+        frmAgain.Show()
+        frmAgain.txtDistance.Text = ""
+        frmAgain.cmdOK.PerformClick()
+        Assert.AreEqual({"", ""}, {Main.lvwMain.Items(0).SubItems(3).Text, Main.lvwMain.Items(0).SubItems(5).Text})
+        Assert.AreEqual(DBNull.Value, Rows("SELECT Distance FROM Running")(0)(0))
     End Sub
 
     <Test>

@@ -43,7 +43,10 @@ Public Class UpdateTests
             Assert.IsFalse(CBool(mi.Invoke(frm, Nothing)))
             strServed = GetType(frmMain).Assembly.GetCustomAttribute(Of AssemblyInformationalVersionAttribute)().InformationalVersion
             Assert.IsTrue(CBool(mi.Invoke(frm, Nothing)))
-            Assert.AreEqual(2, intRequests)
+            ' The same version with a line break after it, as a text file often ends.
+            strServed &= vbLf
+            Assert.IsTrue(CBool(mi.Invoke(frm, Nothing)))
+            Assert.AreEqual(3, intRequests)
         End Using
     End Sub
 
