@@ -62,7 +62,7 @@ Partial Public Class frmMain
             objCommand.Connection = objConn
             ' The window 42195 to 42600 m also counts courses measured slightly long. If several
             ' runs share the minimum time, only the first row returned is shown.
-            objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 42195 AND 42600" & strWhere & ")" & strWhere
+            objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 42195 AND 42600" & strWhere & ") AND Distance BETWEEN 42195 AND 42600" & strWhere
             Try
                 Dim objDataReader As OleDbDataReader
                 objDataReader = objCommand.ExecuteReader()
@@ -99,7 +99,7 @@ Partial Public Class frmMain
                 End If
 
                 'Get fastest halfmarathon...
-                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 21097 AND 21300" & strWhere & ")" & strWhere
+                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 21097 AND 21300" & strWhere & ") AND Distance BETWEEN 21097 AND 21300" & strWhere
                 objDataReader = objCommand.ExecuteReader()
                 If Not objDataReader.IsClosed Then
                     If objDataReader.HasRows Then
@@ -130,7 +130,7 @@ Partial Public Class frmMain
                 End If
 
                 'Get fastest 10 km
-                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 10000 AND 10100" & strWhere & ")" & strWhere
+                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 10000 AND 10100" & strWhere & ") AND Distance BETWEEN 10000 AND 10100" & strWhere
                 objDataReader = objCommand.ExecuteReader()
                 If Not objDataReader.IsClosed Then
                     If objDataReader.HasRows Then
@@ -161,7 +161,7 @@ Partial Public Class frmMain
                 End If
 
                 'Get fastest 5 km
-                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 5000 AND 5100" & strWhere & ")" & strWhere
+                objCommand.CommandText = "SELECT [Time], [Name], [Date] FROM Running WHERE [Time] = (SELECT MIN([Time]) FROM Running WHERE Distance BETWEEN 5000 AND 5100" & strWhere & ") AND Distance BETWEEN 5000 AND 5100" & strWhere
                 objDataReader = objCommand.ExecuteReader()
                 If Not objDataReader.IsClosed Then
                     If objDataReader.HasRows Then
