@@ -59,20 +59,25 @@ Public Class PrintTests
         Return False
     End Function
 
-    <Test>
-    Public Sub RunListIsPagedOntoA4()
+    ''' <summary>
+    ''' The Running tab with the year 2024 chosen: the 70 marathons listed.
+    ''' </summary>
+    Private Sub ListRunsOf2024()
         ClickTab("Running")
         Main.EnumYears(Main.sConn, Main.cboYear)
         Main.cboYear.Text = "2024"
+    End Sub
+
+    <Test>
+    Public Sub RunListIsPagedOntoA4()
+        ListRunsOf2024()
         Assert.AreEqual(70, Main.lvwMain.Items.Count)
         Assert.AreEqual(2, PreviewPages(Main.pdoc).Length)
     End Sub
 
     <Test>
     Public Sub PrintAfterPreviewReachesThePrinter()
-        ClickTab("Running")
-        Main.EnumYears(Main.sConn, Main.cboYear)
-        Main.cboYear.Text = "2024"
+        ListRunsOf2024()
         PreviewPages(Main.pdoc)
         Dim bolPreview As Boolean = True
         Dim h As PrintPageEventHandler = Sub(o, e) bolPreview = Main.pdoc.PrintController.IsPreview
