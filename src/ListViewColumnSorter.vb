@@ -89,11 +89,9 @@ Public Class ListViewColumnSorter
     ''' </summary>
     Public Property SortColumn() As Integer
         Set(ByVal Value As Integer)
-            ' Method body
             ColumnToSort = Value
         End Set
         Get
-            ' Method body
             Return ColumnToSort
         End Get
     End Property
@@ -103,11 +101,9 @@ Public Class ListViewColumnSorter
     ''' </summary>
     Public Property Order() As SortOrder
         Set(ByVal Value As SortOrder)
-            ' Method body
             OrderOfSort = Value
         End Set
         Get
-            ' Method body
             Return OrderOfSort
         End Get
     End Property

@@ -41,9 +41,8 @@ Partial Public Class frmMain
         cn_Local.ConnectionString = strConn
         cn_Local.Open()
 
-        ' A State of 1 is ConnectionState.Open. Every query in this method is skipped unless the
-        ' connection opened.
-        If cn_Local.State = 1 Then
+        ' Every query in this method is skipped unless the connection opened.
+        If cn_Local.State = ConnectionState.Open Then
             Dim cmdc_Local As New OleDbCommand
             Dim cmdp_Local As New OleDbCommand
             cmdc_Local.Connection = cn_Local
@@ -175,7 +174,7 @@ Partial Public Class frmMain
         cn_Local.ConnectionString = strConn
         cn_Local.Open()
 
-        If cn_Local.State = 1 Then
+        If cn_Local.State = ConnectionState.Open Then
             Dim cmdc_Local As New OleDbCommand
             cmdc_Local.Connection = cn_Local
 
@@ -531,7 +530,7 @@ Partial Public Class frmMain
         cn_Local.ConnectionString = sConn
         cn_Local.Open()
 
-        If cn_Local.State = 1 Then
+        If cn_Local.State = ConnectionState.Open Then
             Dim cmdc_Local As New OleDbCommand
             cmdc_Local.Connection = cn_Local
             cmdc_Local.CommandText = "SELECT Description, Url FROM Calendar WHERE ID = ?"

@@ -34,7 +34,7 @@ Partial Public Class frmMain
     Friend WithEvents rbRace As System.Windows.Forms.RadioButton
     Friend WithEvents cboChartYearPrev As ComboBox
 
-#Region " Contols "
+#Region " Controls "
 
     Private Sub mnuOpen_Click(sender As Object, e As System.EventArgs) Handles mnuOpen.Click
         Dim openFD As New OpenFileDialog

@@ -5,9 +5,6 @@ Imports System.Drawing.Printing
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Public module level variable"
-#End Region
-
 #Region "Miscellaneous module level variables"
     ''' <summary>
     ''' This is True while ListShoes refills lvwShoes, including while each item's Checked is set,

@@ -3,10 +3,7 @@ Imports System.Data.OleDb
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Initialization"
     Friend WithEvents lblAverage As System.Windows.Forms.Label
-
-#End Region
 
 #Region "CreateTable"
     Private Sub CreateTable(ByVal strConn As String, ByVal strTable As String)
