@@ -13,7 +13,7 @@ Partial Public Class frmMain
         ' With no connection string the chart is left exactly as it was.
         If Len(strConn) = 0 Then Exit Sub
         Dim cn_Local As New OleDbConnection
-        Dim sqlCommand As String = "1 = 1"
+        Dim strWhere As String = "1 = 1"
 
         ' The monthly query aliases Running as r and the yearly one uses no alias, so iGroup
         ' decides whether the column is written r.Race or Race. iRace 0 keeps rows with Race =
@@ -24,17 +24,17 @@ Partial Public Class frmMain
                 'All runs
                 Select Case iGroup
                     Case 0
-                        sqlCommand = "r.Race = False"
+                        strWhere = "r.Race = False"
                     Case 1
-                        sqlCommand = "Race = False"
+                        strWhere = "Race = False"
                 End Select
             Case 1
                 'Just Races
                 Select Case iGroup
                     Case 0
-                        sqlCommand = "r.Race = True"
+                        strWhere = "r.Race = True"
                     Case 1
-                        sqlCommand = "Race = True"
+                        strWhere = "Race = True"
                 End Select
         End Select
 
@@ -99,7 +99,7 @@ Partial Public Class frmMain
                         "MONTH(m.merge_date) = 10, 'Oktober', MONTH(m.merge_date) = 11, 'November', MONTH(m.merge_date) = 12, 'December') AS x, " &
                         "SUM(IIF(ISNULL(r.Distance), 0, r.Distance / 1000)) AS y
                 FROM (" & sqlMonthsCurrent & ") AS m
-                LEFT JOIN Running r ON MONTH(m.merge_date) = MONTH(r.Date) AND YEAR(m.merge_date) = YEAR(r.Date) AND " & sqlCommand & " GROUP BY m.merge_date"
+                LEFT JOIN Running r ON MONTH(m.merge_date) = MONTH(r.Date) AND YEAR(m.merge_date) = YEAR(r.Date) AND " & strWhere & " GROUP BY m.merge_date"
 
                     If IsNumeric(strYearPrev) Then
                         cmdp_Local.CommandText = "SELECT Switch(MONTH(m.merge_date) = 1, 'Januari', MONTH(m.merge_date) = 2, 'Februari', MONTH(m.merge_date) = 3, 'Mars', " &
@@ -108,14 +108,14 @@ Partial Public Class frmMain
                             "MONTH(m.merge_date) = 10, 'Oktober', MONTH(m.merge_date) = 11, 'November', MONTH(m.merge_date) = 12, 'December') AS x, " &
                             "SUM(IIF(ISNULL(r.Distance), 0, r.Distance / 1000)) AS y
                     FROM (" & sqlMonthsPrevious & ") AS m
-                    LEFT JOIN Running r ON MONTH(m.merge_date) = MONTH(r.Date) AND YEAR(m.merge_date) = YEAR(r.Date) AND " & sqlCommand & " GROUP BY m.merge_date"
+                    LEFT JOIN Running r ON MONTH(m.merge_date) = MONTH(r.Date) AND YEAR(m.merge_date) = YEAR(r.Date) AND " & strWhere & " GROUP BY m.merge_date"
                     End If
                 Case 1
                     cboChartYear.Visible = False
                     ' The yearly chart covers every year in Running, so the year combo box is
                     ' hidden. x is the calendar year and y is the summed distance in km.
                     cmdc_Local.CommandText = "SELECT DATEDIFF('yyyy', 0, Date), YEAR(Date) AS x, SUM(Distance) / 1000 As y FROM " &
-                            "Running WHERE " & sqlCommand & " GROUP BY DATEDIFF('yyyy', 0, Date), YEAR(Date)"
+                            "Running WHERE " & strWhere & " GROUP BY DATEDIFF('yyyy', 0, Date), YEAR(Date)"
                     ' No earlier year to compare with here: cmdp_Local has no query in this view.
                     strYearPrev = ""
             End Select
@@ -182,13 +182,13 @@ Partial Public Class frmMain
                 'Marathonlöpare
                 Dim iTemp As Integer = 0
                 ' 42195 metres is the marathon distance. >= lets longer races count too.
-                Dim SQLString As String = " Distance >= 42195 AND Race = True"
+                Dim strWhere As String = " Distance >= 42195 AND Race = True"
 
                 ' A null VirtualRace counts as not virtual, so older rows without the flag are
                 ' kept.
-                If bolHideVirtual Then SQLString = SQLString & " AND (VirtualRace IS NULL OR VirtualRace = False)"
+                If bolHideVirtual Then strWhere = strWhere & " AND (VirtualRace IS NULL OR VirtualRace = False)"
                 
-                cmdc_Local.CommandText = "SELECT COUNT(*) As Antal FROM Running WHERE" & SQLString
+                cmdc_Local.CommandText = "SELECT COUNT(*) As Antal FROM Running WHERE" & strWhere
 
                 Dim dr_Local As OleDbDataReader
                 dr_Local = cmdc_Local.ExecuteReader
@@ -279,11 +279,11 @@ Partial Public Class frmMain
                 ' Counts distinct Location + Organizer pairs for Swedish marathons since 2000.
                 ' Organizer IS NOT NULL is required because a null Organizer would make the +
                 ' concatenation null.
-                SQLString = " Organizer IS NOT NULL AND Distance >= 42195 AND Race = True AND (Country = 'Sverige' OR Country = 'S') AND YEAR([Date]) >= 2000"
+                strWhere = " Organizer IS NOT NULL AND Distance >= 42195 AND Race = True AND (Country = 'Sverige' OR Country = 'S') AND YEAR([Date]) >= 2000"
 
-                If bolHideVirtual Then SQLString = SQLString & " AND (VirtualRace IS NULL OR VirtualRace = False)"
+                If bolHideVirtual Then strWhere = strWhere & " AND (VirtualRace IS NULL OR VirtualRace = False)"
 
-                cmdc_Local.CommandText = "SELECT COUNT(*) As Antal FROM (SELECT DISTINCT(Location + Organizer) FROM Running WHERE" & SQLString & ")"
+                cmdc_Local.CommandText = "SELECT COUNT(*) As Antal FROM (SELECT DISTINCT(Location + Organizer) FROM Running WHERE" & strWhere & ")"
 
                 dr_Local = cmdc_Local.ExecuteReader
 
@@ -297,13 +297,13 @@ Partial Public Class frmMain
                 End If
 
                 Dim iTemp2 As Integer = 0
-                SQLString = " Distance >= 42195 AND Race = True AND (Country = 'Sverige' OR Country = 'S') AND YEAR([Date]) >= 2000"
+                strWhere = " Distance >= 42195 AND Race = True AND (Country = 'Sverige' OR Country = 'S') AND YEAR([Date]) >= 2000"
 
-                If bolHideVirtual Then SQLString = SQLString & " AND (VirtualRace IS NULL OR VirtualRace = False)"
+                If bolHideVirtual Then strWhere = strWhere & " AND (VirtualRace IS NULL OR VirtualRace = False)"
 
                 ' A second count over Location alone. The badge below is granted when either count
                 ' is 20 or more.
-                cmdc_Local.CommandText = "SELECT COUNT(*) As Antal FROM (SELECT DISTINCT(Location) FROM Running WHERE" & SQLString & ")"
+                cmdc_Local.CommandText = "SELECT COUNT(*) As Antal FROM (SELECT DISTINCT(Location) FROM Running WHERE" & strWhere & ")"
 
                 dr_Local = cmdc_Local.ExecuteReader
 
@@ -324,14 +324,14 @@ Partial Public Class frmMain
 
                 'Internationell löpare - Länderrekord
                 iTemp = 0
-                SQLString = " Distance >= 42195 AND Race = True"
+                strWhere = " Distance >= 42195 AND Race = True"
 
-                If bolHideVirtual Then SQLString = SQLString & " AND (VirtualRace IS NULL OR VirtualRace = False)"
+                If bolHideVirtual Then strWhere = strWhere & " AND (VirtualRace IS NULL OR VirtualRace = False)"
 
                 ' Each distinct marathon country is checked with IsEuropeanCountry. Reaching 25 or
                 ' more European countries sets item 14. No rows at all also gives image 9.
                 cmdc_Local.CommandText = "SELECT Country FROM (SELECT DISTINCT(Country) " & _
-                                         "FROM Running WHERE" & SQLString & ")"
+                                         "FROM Running WHERE" & strWhere & ")"
                 dr_Local = cmdc_Local.ExecuteReader
 
                 If Not dr_Local.IsClosed = True Then
@@ -369,23 +369,23 @@ Partial Public Class frmMain
 
                     If rbMale.Checked = True Then
                         'Prestationsnål (100 pinnar): Alla bokstavsmärkena.
-                        SQLString = " Distance >= 42195 AND Race = True AND [Time] <= 11400"
+                        strWhere = " Distance >= 42195 AND Race = True AND [Time] <= 11400"
 
                         ' bolExcludeVirtual is set to True at the start of the method and never
                         ' changed, so this condition always adds the virtual-race filter.
-                        If bolExcludeVirtual = True Or bolHideVirtual = True Then SQLString = SQLString & " AND (VirtualRace IS NULL OR VirtualRace = False)"
+                        If bolExcludeVirtual = True Or bolHideVirtual = True Then strWhere = strWhere & " AND (VirtualRace IS NULL OR VirtualRace = False)"
                         
                         ' Time is stored in seconds. 11400 = 3·3600 + 10·60, which is 3:10:00.
                         lvw.Items(15).SubItems(1).Text = "3:10 eller snabbare"
-                        cmdc_Local.CommandText = "SELECT COUNT(*) FROM Running WHERE" & SQLString
+                        cmdc_Local.CommandText = "SELECT COUNT(*) FROM Running WHERE" & strWhere
                     ElseIf rbFemale.Checked = True Then
                         ' 12600 seconds is 3:30:00.
-                        SQLString = " Distance >= 42195 AND Race = True AND [Time] <= 12600"
+                        strWhere = " Distance >= 42195 AND Race = True AND [Time] <= 12600"
 
-                        If bolExcludeVirtual = True Or bolHideVirtual = True Then SQLString = SQLString & " AND (VirtualRace IS NULL OR VirtualRace = False)"
+                        If bolExcludeVirtual = True Or bolHideVirtual = True Then strWhere = strWhere & " AND (VirtualRace IS NULL OR VirtualRace = False)"
 
                         lvw.Items(15).SubItems(1).Text = "3:30 eller snabbare"
-                        cmdc_Local.CommandText = "SELECT COUNT(*) FROM Running WHERE" & SQLString
+                        cmdc_Local.CommandText = "SELECT COUNT(*) FROM Running WHERE" & strWhere
                     End If
 
                     ' This block is entered only when one of the two radio buttons is checked, so
@@ -413,20 +413,20 @@ Partial Public Class frmMain
 
                     If rbMale.Checked = True Then
                         'Prestationsmärke brons (50 pinnar): x2-märken klovriket i nummerordning, alla 2x-märken klovriket i nummerordning.
-                        SQLString = " Distance >= 42195 AND Race = True AND [Time] <= 10800"
+                        strWhere = " Distance >= 42195 AND Race = True AND [Time] <= 10800"
 
-                        If bolExcludeVirtual = True Or bolHideVirtual = True Then SQLString = SQLString & " AND (VirtualRace IS NULL OR VirtualRace = False)"
+                        If bolExcludeVirtual = True Or bolHideVirtual = True Then strWhere = strWhere & " AND (VirtualRace IS NULL OR VirtualRace = False)"
 
                         lvw.Items(16).SubItems(1).Text = "3:00 eller snabbare"
-                        cmdc_Local.CommandText = "SELECT COUNT(*) FROM Running WHERE" & SQLString
+                        cmdc_Local.CommandText = "SELECT COUNT(*) FROM Running WHERE" & strWhere
                     ElseIf rbFemale.Checked = True Then
                         'Eller 4x-märken klovriket i nummerordning.
-                        SQLString = " Distance >= 42195 AND Race = True AND [Time] <= 12000"
+                        strWhere = " Distance >= 42195 AND Race = True AND [Time] <= 12000"
 
-                        If bolExcludeVirtual = True Or bolHideVirtual = True Then SQLString = SQLString & " AND (VirtualRace IS NULL OR VirtualRace = False)"
+                        If bolExcludeVirtual = True Or bolHideVirtual = True Then strWhere = strWhere & " AND (VirtualRace IS NULL OR VirtualRace = False)"
 
                         lvw.Items(16).SubItems(1).Text = "3:20 eller snabbare"
-                        cmdc_Local.CommandText = "SELECT COUNT(*) FROM Running WHERE" & SQLString
+                        cmdc_Local.CommandText = "SELECT COUNT(*) FROM Running WHERE" & strWhere
                     End If
 
                     dr_Local = cmdc_Local.ExecuteReader

@@ -179,7 +179,7 @@ Partial Public Class frmMain
         frmSettings.ShowDialog()
     End Sub
 
-    Private Sub mtb1_TextChanged1(sender As Object, e As System.EventArgs) Handles mtb1.TextChanged
+    Private Sub mtb1_TextChanged(sender As Object, e As System.EventArgs) Handles mtb1.TextChanged
         Dim iMin, iSec As Integer
 
         ' The text is read as "mm:ss": two minute digits, a separator, then seconds from position
@@ -243,14 +243,14 @@ Partial Public Class frmMain
         Dim fntText As New Font("Courier", 10)
         Dim fntHeader As New Font("Courier", 11, FontStyle.Bold)
         Dim xPos, yPos As Single
-        Dim x As Single
-        Dim y As Single
+        Dim xNumberRight As Single
+        Dim xDistanceRight As Single
 
         xPos = e.PageSettings.Margins.Left
         yPos = e.PageSettings.Margins.Top
-        ' x is the right edge of the number column, measured from the "Nr" header text, so row
-        ' numbers line up on the right under it.
-        x = xPos + e.Graphics.MeasureString("Nr", fntHeader).Width
+        ' xNumberRight is the right edge of the number column, measured from the "Nr" header text,
+        ' so row numbers line up on the right under it.
+        xNumberRight = xPos + e.Graphics.MeasureString("Nr", fntHeader).Width
         e.Graphics.DrawString(My.Resources.strNumber, fntHeader, Brushes.Black, xPos, yPos)
         xPos = xPos + 30
         e.Graphics.DrawString(My.Resources.strDate, fntHeader, Brushes.Black, xPos, yPos)
@@ -259,9 +259,9 @@ Partial Public Class frmMain
         xPos = xPos + 234
         e.Graphics.DrawString(My.Resources.strPlace, fntHeader, Brushes.Black, xPos, yPos)
         xPos = xPos + 130
-        ' y is the right edge of the distance header. Distance values are placed relative to it
-        ' (see the row loop) so their last digits line up.
-        y = xPos + e.Graphics.MeasureString(My.Resources.strDistance, fntHeader).Width
+        ' xDistanceRight is the right edge of the distance header. Distance values are placed
+        ' relative to it (see the row loop) so their last digits line up.
+        xDistanceRight = xPos + e.Graphics.MeasureString(My.Resources.strDistance, fntHeader).Width
         e.Graphics.DrawString(My.Resources.strDistance, fntHeader, Brushes.Black, xPos, yPos)
         xPos = xPos + 74
         e.Graphics.DrawString(My.Resources.strTime, fntHeader, Brushes.Black, xPos, yPos)
@@ -278,12 +278,12 @@ Partial Public Class frmMain
             iRow += 1
 
             xPos = e.PageSettings.Margins.Left
-            ' This overwrites the margin value just set, so the number ends exactly at x.
-            xPos = x - e.Graphics.MeasureString(iRow.ToString, fntText).Width
+            ' This overwrites the margin value just set, so the number ends exactly at xNumberRight.
+            xPos = xNumberRight - e.Graphics.MeasureString(iRow.ToString, fntText).Width
             e.Graphics.DrawString(iRow.ToString, fntText, Brushes.Black, xPos, yPos)
             ' The 80 and 234 steps below repeat the header steps, so each value starts at the same
             ' offset as its column header.
-            xPos = x + 8
+            xPos = xNumberRight + 8
             ' Each list item needs at least six subitems (0 to 5), or indexing throws.
             e.Graphics.DrawString((lvwMain.Items.Item(i).Text), fntText, Brushes.Black, xPos, yPos)
             xPos = xPos + 80
@@ -291,9 +291,9 @@ Partial Public Class frmMain
             xPos = xPos + 234
             e.Graphics.DrawString(lvwMain.Items.Item(i).SubItems(2).Text, fntText, Brushes.Black, xPos, yPos)
             ' Right-aligns the distance so it ends 4 units past the header's right edge.
-            xPos = 4 + y - e.Graphics.MeasureString(lvwMain.Items.Item(i).SubItems(3).Text, fntText).Width
+            xPos = 4 + xDistanceRight - e.Graphics.MeasureString(lvwMain.Items.Item(i).SubItems(3).Text, fntText).Width
             e.Graphics.DrawString(lvwMain.Items.Item(i).SubItems(3).Text, fntText, Brushes.Black, xPos, yPos)
-            xPos = y + 14
+            xPos = xDistanceRight + 14
             e.Graphics.DrawString(lvwMain.Items.Item(i).SubItems(4).Text, fntText, Brushes.Black, xPos, yPos)
             xPos = xPos + 72
             e.Graphics.DrawString(lvwMain.Items.Item(i).SubItems(5).Text, fntText, Brushes.Black, xPos, yPos)
@@ -321,12 +321,12 @@ Partial Public Class frmMain
         Dim fntText As New Font("Courier", 10)
         Dim fntHeader As New Font("Courier", 11, FontStyle.Bold)
         Dim xPos, yPos As Single
-        Dim x As Single
-        Dim y As Single
+        Dim xNumberRight As Single
+        Dim xDistanceRight As Single
 
         xPos = e.PageSettings.Margins.Left
         yPos = e.PageSettings.Margins.Top
-        x = xPos + e.Graphics.MeasureString("Nr", fntHeader).Width
+        xNumberRight = xPos + e.Graphics.MeasureString("Nr", fntHeader).Width
         e.Graphics.DrawString(My.Resources.strNumber, fntHeader, Brushes.Black, xPos, yPos)
         xPos = xPos + 30
         e.Graphics.DrawString(My.Resources.strDate, fntHeader, Brushes.Black, xPos, yPos)
@@ -335,7 +335,7 @@ Partial Public Class frmMain
         xPos = xPos + 234
         e.Graphics.DrawString(My.Resources.strPlace, fntHeader, Brushes.Black, xPos, yPos)
         xPos = xPos + 130
-        y = xPos + e.Graphics.MeasureString(My.Resources.strDistance, fntHeader).Width
+        xDistanceRight = xPos + e.Graphics.MeasureString(My.Resources.strDistance, fntHeader).Width
         e.Graphics.DrawString(My.Resources.strDistance, fntHeader, Brushes.Black, xPos, yPos)
         xPos = xPos + 74
         e.Graphics.DrawString(My.Resources.strTime, fntHeader, Brushes.Black, xPos, yPos)
@@ -349,17 +349,17 @@ Partial Public Class frmMain
             iRow += 1
 
             xPos = e.PageSettings.Margins.Left
-            xPos = x - e.Graphics.MeasureString(iRow.ToString, fntText).Width
+            xPos = xNumberRight - e.Graphics.MeasureString(iRow.ToString, fntText).Width
             e.Graphics.DrawString(iRow.ToString, fntText, Brushes.Black, xPos, yPos)
-            xPos = x + 8
+            xPos = xNumberRight + 8
             e.Graphics.DrawString((lvwReport.Items.Item(i).Text), fntText, Brushes.Black, xPos, yPos)
             xPos = xPos + 80
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(1).Text, fntText, Brushes.Black, xPos, yPos)
             xPos = xPos + 234
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(2).Text, fntText, Brushes.Black, xPos, yPos)
-            xPos = 4 + y - e.Graphics.MeasureString(lvwReport.Items.Item(i).SubItems(3).Text, fntText).Width
+            xPos = 4 + xDistanceRight - e.Graphics.MeasureString(lvwReport.Items.Item(i).SubItems(3).Text, fntText).Width
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(3).Text, fntText, Brushes.Black, xPos, yPos)
-            xPos = y + 14
+            xPos = xDistanceRight + 14
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(4).Text, fntText, Brushes.Black, xPos, yPos)
             xPos = xPos + 72
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(5).Text, fntText, Brushes.Black, xPos, yPos)
@@ -384,12 +384,12 @@ Partial Public Class frmMain
         Dim fntText As New Font("Courier", 9)
         Dim fntHeader As New Font("Courier", 11, FontStyle.Bold)
         Dim xPos, yPos As Single
-        Dim x As Single
-        Dim y As Single
+        Dim xNumberRight As Single
+        Dim xDistanceRight As Single
 
         xPos = e.PageSettings.Margins.Left
         yPos = e.PageSettings.Margins.Top
-        x = xPos + e.Graphics.MeasureString("Nr", fntHeader).Width
+        xNumberRight = xPos + e.Graphics.MeasureString("Nr", fntHeader).Width
         e.Graphics.DrawString(My.Resources.strNumber, fntHeader, Brushes.Black, xPos, yPos)
         xPos = xPos + 30
         e.Graphics.DrawString(My.Resources.strDate, fntHeader, Brushes.Black, xPos, yPos)
@@ -398,7 +398,7 @@ Partial Public Class frmMain
         xPos = xPos + 234
         e.Graphics.DrawString(My.Resources.strPlace, fntHeader, Brushes.Black, xPos, yPos)
         xPos = xPos + 130
-        y = xPos + e.Graphics.MeasureString(My.Resources.strDistance, fntHeader).Width
+        xDistanceRight = xPos + e.Graphics.MeasureString(My.Resources.strDistance, fntHeader).Width
         e.Graphics.DrawString(My.Resources.strDistance, fntHeader, Brushes.Black, xPos, yPos)
         xPos = xPos + 74
         e.Graphics.DrawString(My.Resources.strTime, fntHeader, Brushes.Black, xPos, yPos)
@@ -416,17 +416,17 @@ Partial Public Class frmMain
             iRow += 1
 
             xPos = e.PageSettings.Margins.Left
-            xPos = x - e.Graphics.MeasureString(iRow.ToString, fntText).Width
+            xPos = xNumberRight - e.Graphics.MeasureString(iRow.ToString, fntText).Width
             e.Graphics.DrawString(iRow.ToString, fntText, Brushes.Black, xPos, yPos)
-            xPos = x + 8
+            xPos = xNumberRight + 8
             e.Graphics.DrawString((lvwReport.Items.Item(i).Text), fntText, Brushes.Black, xPos, yPos)
             xPos = xPos + 80
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(1).Text, fntText, Brushes.Black, xPos, yPos)
             xPos = xPos + 234
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(2).Text, fntText, Brushes.Black, xPos, yPos)
-            xPos = 4 + y - e.Graphics.MeasureString(lvwReport.Items.Item(i).SubItems(3).Text, fntText).Width
+            xPos = 4 + xDistanceRight - e.Graphics.MeasureString(lvwReport.Items.Item(i).SubItems(3).Text, fntText).Width
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(3).Text, fntText, Brushes.Black, xPos, yPos)
-            xPos = y + 14
+            xPos = xDistanceRight + 14
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(4).Text, fntText, Brushes.Black, xPos, yPos)
             xPos = xPos + 72
             e.Graphics.DrawString(lvwReport.Items.Item(i).SubItems(5).Text, fntText, Brushes.Black, xPos, yPos)

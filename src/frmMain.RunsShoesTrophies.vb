@@ -27,9 +27,9 @@ Partial Public Class frmMain
     Public Sub ListRuns(strConn As String, ByRef lvw As ListView, iRace As Integer, strYear As String, sName As String, sDistanceMin As String, sDistanceMax As String, iShoes As Integer, strTimeMax As String, Optional strSortOrder As String = "DESC", Optional intIndex As Integer = -1, Optional bolHideVirtual As Boolean = False)
 
         Dim iTotalTime As Integer
-        Dim lRunCount As Integer
+        Dim lTimedDistance As Integer
         Dim iTotalDist As Integer
-        Dim lTotalDistance As Integer
+        Dim lTimedRunCount As Integer
         Dim i As Integer
 
         'Check for correct input string.
@@ -190,11 +190,10 @@ Partial Public Class frmMain
                             lvw.Items(i).SubItems.Add(FormatSecondsToTime(dr("Time")))
                             If Not IsDBNull(dr("Distance")) Then
                                 lvw.Items(i).SubItems.Add(FormatSpeedToPace(dr("Time"), dr("Distance")))
-                                ' Despite the names, lRunCount sums metres and lTotalDistance
-                                ' counts runs. Only runs with both a time above zero and a
-                                ' distance add to these two totals.
-                                lRunCount = lRunCount + dr("Distance")
-                                lTotalDistance = lTotalDistance + 1
+                                ' Only runs with both a time above zero and a distance add to
+                                ' these two totals.
+                                lTimedDistance = lTimedDistance + dr("Distance")
+                                lTimedRunCount = lTimedRunCount + 1
                             Else
                                 ' This keeps the pace column present when a time exists but the
                                 ' distance does not.
@@ -230,16 +229,16 @@ Partial Public Class frmMain
 
         ' The average line follows the list: with no run that has both a time and a distance it is empty.
         lblStats.Text = ""
-        If lTotalDistance > 0 Then
+        If lTimedRunCount > 0 Then
             Try
                 'Stats.
-                If lRunCount >= 1000 Then ' Only compute stats if total distance is atleast 1000 meters.
+                If lTimedDistance >= 1000 Then ' Only compute stats if total distance is atleast 1000 meters.
                     ' This is the average km per run, e.g. 30000 m over 3 runs gives 30000 / 3000
                     ' = 10.0.
-                    Dim kmTot As Decimal = Math.Round(CDec(lRunCount / (1000 * lTotalDistance)), 1)
-                    Dim pace As String = FormatSecondsToTime(iTotalTime / lTotalDistance)
+                    Dim kmPerRun As Decimal = Math.Round(CDec(lTimedDistance / (1000 * lTimedRunCount)), 1)
+                    Dim strTimePerRun As String = FormatSecondsToTime(iTotalTime / lTimedRunCount)
                     ' The pace over all listed runs, e.g. 9300 s over 30000 m gives 5:10 min/km.
-                    lblStats.Text = "Medel: " & kmTot & " km/pass, " & pace & "/pass, " & FormatSpeedToPace(iTotalTime, lRunCount) & " min/km"
+                    lblStats.Text = "Medel: " & kmPerRun & " km/pass, " & strTimePerRun & "/pass, " & FormatSpeedToPace(iTotalTime, lTimedDistance) & " min/km"
                 Else
                     lblStats.Text = ""
                 End If

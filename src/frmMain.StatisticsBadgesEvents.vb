@@ -544,7 +544,7 @@ Partial Public Class frmMain
                             itemX = lvw.Items.Add(dtDate.ToShortDateString)
                             ' The Tag holds the ID as a string, and the selection is restored by
                             ' comparing it with strSelected.
-                            itemX.Tag = CStr(objDataReader("ID").ToString())
+                            itemX.Tag = objDataReader("ID").ToString()
                             If Not IsDBNull(objDataReader("RaceName")) Then
                                 itemX.SubItems.Add(objDataReader("RaceName"))
                             Else
@@ -609,12 +609,12 @@ Partial Public Class frmMain
 
                 ' The leading space is needed because this is appended straight after "WHERE".
                 ' Only races of at least marathon length qualify.
-                Dim strVirtual As String = " Distance >= 42195 AND Race = True"
+                Dim strWhere As String = " Distance >= 42195 AND Race = True"
 
                 ' Virtual races are only excluded when the checkbox asks for it. Both False and a
                 ' missing value count as not virtual.
                 If bolHideVirtual = True Then
-                    strVirtual = strVirtual & " AND (VirtualRace IS NULL OR VirtualRace = False)"
+                    strWhere = strWhere & " AND (VirtualRace IS NULL OR VirtualRace = False)"
                 End If
 
                 'Male
@@ -624,10 +624,10 @@ Partial Public Class frmMain
                         ' Male limits in seconds, those GetDecorations ticks by: 11400 = 3:10:00,
                         ' 10800 = 3:00:00, 10200 = 2:50:00, 9600 = 2:40:00. Index 15 is the loosest
                         ' limit and 18 the tightest.
-                        Case 15 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 11400"
-                        Case 16 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 10800"
-                        Case 17 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 10200"
-                        Case 18 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 9600"
+                        Case 15 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strWhere & " AND [Time] <= 11400"
+                        Case 16 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strWhere & " AND [Time] <= 10800"
+                        Case 17 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strWhere & " AND [Time] <= 10200"
+                        Case 18 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strWhere & " AND [Time] <= 9600"
                     End Select
 
                     'Female
@@ -636,10 +636,10 @@ Partial Public Class frmMain
                     Select Case lvwDecorations.SelectedItems(0).Index
                         ' Female limits in seconds: 12600 = 3:30:00, 12000 = 3:20:00, 11400 =
                         ' 3:10:00, 10500 = 2:55:00.
-                        Case 15 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 12600"
-                        Case 16 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 12000"
-                        Case 17 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 11400"
-                        Case 18 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strVirtual & " AND [Time] <= 10500"
+                        Case 15 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strWhere & " AND [Time] <= 12600"
+                        Case 16 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strWhere & " AND [Time] <= 12000"
+                        Case 17 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strWhere & " AND [Time] <= 11400"
+                        Case 18 : objCommand.CommandText = "SELECT * FROM Running WHERE" & strWhere & " AND [Time] <= 10500"
                     End Select
 
                 End If

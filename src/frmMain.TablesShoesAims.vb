@@ -211,7 +211,7 @@ Partial Public Class frmMain
         If Len(sConn) <> 0 Then
             Dim conn As New OleDbConnection, cmd As New OleDbCommand
             Dim reader As OleDbDataReader
-            Dim sCount As Integer
+            Dim i As Integer
 
             conn.ConnectionString = sConn
             conn.Open()
@@ -225,12 +225,12 @@ Partial Public Class frmMain
 
                         If reader.IsClosed <> True Then
                             If reader.HasRows Then
-                                sCount = 0
+                                i = 0
                                 Do While reader.Read
                                     cbo.Items.Add(reader(1))
-                                    ReDim Preserve arrShoes(sCount)
-                                    arrShoes(sCount) = reader(0)
-                                    sCount = sCount + 1
+                                    ReDim Preserve arrShoes(i)
+                                    arrShoes(i) = reader(0)
+                                    i = i + 1
                                 Loop
                             End If
                         End If

@@ -467,16 +467,14 @@ Partial Public Class frmMain
         ' comma so both separators are accepted where comma is the decimal mark. The product
         ' relies on implicit conversion of both strings to numbers.
         If IsNumeric(strDistance.Replace(".", ",")) And IsNumeric(strSec) Then
-            Dim ts As New TimeSpan
             ' For example, pace "5:30" is 330 s per km, so 10 km gives 3300 s, shown as
             ' "00:55:00". Results of 24 hours or more show a day part, as in "1.02:00:00".
-            ts = TimeSpan.FromSeconds(strDistance.Replace(".", ",") * strSec)
-            lblTimeResult.Text = ts.ToString
+            lblTimeResult.Text = TimeSpan.FromSeconds(strDistance.Replace(".", ",") * strSec).ToString
         End If
 
     End Sub
 
-    Private Sub ChangeShoeStatus(ByVal sConn As String, ByVal sID As String, ByVal sValue As Boolean)
+    Private Sub ChangeShoeStatus(ByVal sConn As String, ByVal sID As String, ByVal bolActive As Boolean)
 
         ' Connection to DB
         Dim cn As New OleDb.OleDbConnection
@@ -500,7 +498,7 @@ Partial Public Class frmMain
         ' OLE DB parameters are positional. The AddWithValue calls must follow the order of the
         ' question marks; their names are ignored.
         cmd.CommandText = "UPDATE Shoes SET Active = ? WHERE ID = ?"
-        cmd.Parameters.AddWithValue("@Active", sValue)
+        cmd.Parameters.AddWithValue("@Active", bolActive)
         cmd.Parameters.AddWithValue("@ID", sID)
         Try
             cmd.ExecuteNonQuery()
@@ -545,8 +543,7 @@ Partial Public Class frmMain
 
         ' One row is enough because Fill builds the column list from the result schema, even when
         ' the table has no rows.
-        Dim sqlSelect As String = "SELECT TOP 1 * FROM " & sTable
-        Dim sqlAdapter As New OleDb.OleDbDataAdapter(sqlSelect, cnColumn)
+        Dim sqlAdapter As New OleDb.OleDbDataAdapter("SELECT TOP 1 * FROM " & sTable, cnColumn)
         sqlAdapter.Fill(tbl)
 
         If tbl.Columns.IndexOf(sColumn) = -1 Then

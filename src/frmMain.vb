@@ -55,7 +55,7 @@ Partial Public Class frmMain
 
     ' Combobox År
     ' A DropDownList's Text changes only with its selection, and Mono raises no TextChanged then.
-    Private Sub cboYear_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboYear.SelectedIndexChanged
+    Private Sub cboYear_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboYear.SelectedIndexChanged
         ' Same guard as the shoes filter: without a connection string there is nothing to list.
         If Len(sConn) > 0 Then
             ' Enumerera löprundor
@@ -97,9 +97,9 @@ Partial Public Class frmMain
 
     ' Visa tooltip
     Private Sub chtStats_GetToolTipText(ByVal sender As Object, ByVal e As System.Windows.Forms.DataVisualization.Charting.ToolTipEventArgs) Handles chtStats.GetToolTipText
-        Dim cstr1 As String = ""
-        Dim cstr2 As String = ""
-        Select Case CType(e.HitTestResult.ChartElementType, System.Windows.Forms.DataVisualization.Charting.ChartElementType)
+        Dim strLabel As String = ""
+        Dim strDistance As String = ""
+        Select Case e.HitTestResult.ChartElementType
             Case System.Windows.Forms.DataVisualization.Charting.ChartElementType.DataPoint
                 Dim i As Integer
                 For i = 0 To chtStats.Series.Count - 1
@@ -115,19 +115,19 @@ Partial Public Class frmMain
                         ' hovered series. For example, hovering the second series at point 3 shows
                         ' series 0's label for point 3 and series i's value there.
                         Case 0
-                            cstr1 = chtStats.Series(0).Points(e.HitTestResult.PointIndex).AxisLabel.ToString
-                            cstr2 = chtStats.Series(i).Points(e.HitTestResult.PointIndex).YValues(0).ToString
+                            strLabel = chtStats.Series(0).Points(e.HitTestResult.PointIndex).AxisLabel.ToString
+                            strDistance = chtStats.Series(i).Points(e.HitTestResult.PointIndex).YValues(0).ToString
                         ' Yearly view: both the year (XValue) and the distance come from series 0,
                         ' whichever series was hovered.
                         Case 1
-                            cstr1 = chtStats.Series(0).Points(e.HitTestResult.PointIndex).XValue
-                            cstr2 = chtStats.Series(0).Points(e.HitTestResult.PointIndex).YValues(0).ToString
+                            strLabel = chtStats.Series(0).Points(e.HitTestResult.PointIndex).XValue
+                            strDistance = chtStats.Series(0).Points(e.HitTestResult.PointIndex).YValues(0).ToString
                     End Select
                     ' Only the month and year views set a tooltip. Any other chart index keeps the
                     ' default text.
                     Select Case cboChart.SelectedIndex
                         Case 0, 1
-                            e.Text = cstr1 & ": " & cstr2 & " km"
+                            e.Text = strLabel & ": " & strDistance & " km"
                     End Select
                 End If
         End Select
@@ -690,13 +690,13 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub mnuNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNew.Click
-        Dim ofd As SaveFileDialog = New SaveFileDialog()
+        Dim saveFD As SaveFileDialog = New SaveFileDialog()
 
         ' Befintlig databas
-        If ofd.CheckFileExists = True Then GoTo SkipCreateDatabase
+        If saveFD.CheckFileExists = True Then GoTo SkipCreateDatabase
 
         ' Skapa databas
-        With ofd
+        With saveFD
             .DefaultExt = "*.mdb"   ' Standardtyp MDB
             .Filter = My.Resources.strAccessDatabaseFilter    ' MDB-databas
             .ShowDialog()
@@ -727,7 +727,7 @@ Partial Public Class frmMain
 
 ' Both paths end here, so the dialog is disposed whether or not a database was created.
 SkipCreateDatabase:
-        ofd.Dispose()
+        saveFD.Dispose()
     End Sub
 
 End Class
