@@ -493,7 +493,7 @@ Module modGeneral
                                 "Zimbabwe"
                                 }
 
-        Dim strS_Asien As String() = {
+        Dim strAsien As String() = {
                                 "Afghanistan",
                                 "Armenien", 'TRANSCONTINENTAL
                                 "Azerbajdzjan", 'TRANSCONTINENTAL
@@ -544,7 +544,7 @@ Module modGeneral
 
         ' This list feeds only GetAllCountries. It includes "Norge och Sverige", which the list in
         ' GetEuropeanCountries does not.
-        Dim strS_Europa2 As String() = {
+        Dim strEuropa As String() = {
                                 "Albanien",
                                 "Andorra",
                                 "Armenien", 'TRANSCONTINENTAL
@@ -663,7 +663,7 @@ Module modGeneral
 
         ' Union drops duplicates, so a country listed under both Asia and Europe appears once.
         ' CountryExists relies on that.
-        Dim strArrUnion As String() = strAfrika.Union(strS_Asien).ToArray().Union(strS_Europa2).ToArray().Union(strN_Amerika).ToArray().Union(strOceanien).ToArray().Union(strS_Amerika).ToArray()
+        Dim strArrUnion As String() = strAfrika.Union(strAsien).ToArray().Union(strEuropa).ToArray().Union(strN_Amerika).ToArray().Union(strOceanien).ToArray().Union(strS_Amerika).ToArray()
 
         ' Array.Sort uses the current culture's string order, which decides where names with å, ä,
         ' ö and accents fall.
@@ -680,7 +680,7 @@ Module modGeneral
     ''' </summary>
     Public Function GetEuropeanCountries() As String()
 
-        Dim strS_Europa2 As String() = {
+        Dim strEuropa As String() = {
                                 "Albanien",
                                 "Andorra",
                                 "Armenien", 'TRANSCONTINENTAL
@@ -738,7 +738,7 @@ Module modGeneral
                                 "Österrike"
                                 }
 
-        GetEuropeanCountries = strS_Europa2
+        GetEuropeanCountries = strEuropa
 
     End Function
 

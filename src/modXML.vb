@@ -6,18 +6,18 @@ Module modXML
     ''' Sums time and distance over all laps of all activities in the file and writes the totals to
     ''' the controls. When there are several activities, dtp ends at the last Id.
     ''' </summary>
-    Public Function ReadXML(ByVal strUrl As String, ByRef txtDistance As TextBox, ByRef cboHours As ComboBox, ByRef cboMinutes As ComboBox, ByRef cboSeconds As ComboBox, ByRef dtp As DateTimePicker) As String
+    Public Function ReadXML(ByVal strFileName As String, ByRef txtDistance As TextBox, ByRef cboHours As ComboBox, ByRef cboMinutes As ComboBox, ByRef cboSeconds As ComboBox, ByRef dtp As DateTimePicker) As String
         Dim oDoc As New XmlDocument
         Dim oNodes As XmlNodeList
 
-        oDoc.Load(strUrl)
+        oDoc.Load(strFileName)
 
         ' The root must carry an xmlns attribute. XPath matches namespaced elements only through a
         ' prefix bound to that namespace.
-        Dim mPrefix As String = oDoc.DocumentElement.Attributes("xmlns").Value
+        Dim strNamespace As String = oDoc.DocumentElement.Attributes("xmlns").Value
         Dim nsmgr As XmlNamespaceManager = New XmlNamespaceManager(oDoc.NameTable)
 
-        nsmgr.AddNamespace("x", mPrefix)
+        nsmgr.AddNamespace("x", strNamespace)
         oNodes = oDoc.SelectNodes("/x:TrainingCenterDatabase/x:Activities/x:Activity", nsmgr)
 
         Dim n As XmlNode
