@@ -138,7 +138,7 @@ Public Class frmActivities
 
             If cnConnect.State = ConnectionState.Open Then
 
-                Dim MustInsert As Boolean = True
+                Dim bolSkipInsert As Boolean = True
                 Dim cmd As New OleDbCommand
 
                 cmd.Connection = cnConnect
@@ -155,7 +155,7 @@ Public Class frmActivities
                             ' A null Status counts as 0, so that activity is still listed.
                             If Not IsDBNull(DR("Status")) Then lngStatus = DR("Status")
                         Else
-                            MustInsert = False
+                            bolSkipInsert = False
                         End If
                         DR.Close()
                     End If
@@ -166,7 +166,7 @@ Public Class frmActivities
 
                 ' Reached only when the query returned no row, so each activity seen for the first
                 ' time gets one row with status 0. If the read threw, no row is added.
-                If Not MustInsert Then
+                If Not bolSkipInsert Then
                     cmd.CommandText = "INSERT INTO WebService (ActivityID, Status) VALUES(?, 0)"
                     cmd.ExecuteNonQuery()
                 End If
@@ -198,9 +198,9 @@ Public Class frmActivities
         Try
             With New WebClient
                 .Encoding = Encoding.UTF8
-                Dim strTemp As String = .DownloadString(strURL)
+                Dim strJson As String = .DownloadString(strURL)
                 .Dispose()
-                Dim job As New JSONObject(strTemp)
+                Dim job As New JSONObject(strJson)
                 Dim activities As JSONValue = job.GetProperty("activityList")
                 For Each jv As JSONValue In activities.Value
                     Dim activity As JSONObject = jv.Value

@@ -70,7 +70,7 @@ Public Class frmAdd
 
         ' Empty or non-numeric time parts count as zero. For example, 1:02:03 gives 3 + 2*60 +
         ' 1*3600 = 3723 seconds.
-        Dim intTime, dgTime As Integer
+        Dim intTime, intShoes As Integer
 
         If IsNumeric(Me.cboSeconds.Text) Then
             intTime = CInt(Me.cboSeconds.Text)
@@ -86,25 +86,25 @@ Public Class frmAdd
 
         ' Built as year-month-day without zero padding. AddRun puts it inside a # date literal,
         ' and CDate parses it back below to get the year.
-        Dim dDate As String = Me.dtp.Value.Year.ToString & "-" & Me.dtp.Value.Month.ToString & "-" & Me.dtp.Value.Day.ToString
+        Dim strDate As String = Me.dtp.Value.Year.ToString & "-" & Me.dtp.Value.Month.ToString & "-" & Me.dtp.Value.Day.ToString
 
         ' The shoe value is taken from the array slot whose index equals the combo's
         ' SelectedIndex, so the array must stay in the same order as the cboShoes items. With no
-        ' shoe selected, dgTime stays 0.
+        ' shoe selected, intShoes stays 0.
         If Not IsNothing(arrShoes) Then
             For intCount As Integer = LBound(arrShoes) To UBound(arrShoes)
                 If intCount = Me.cboShoes.SelectedIndex Then
-                    dgTime = arrShoes(intCount)
+                    intShoes = arrShoes(intCount)
                     Exit For
                 End If
             Next
         End If
 
         ' A failed insert keeps the form open with what was entered.
-        If Not AddRun(frmMain.sConn, Me.cboRoute.Text, Me.cboLocation.Text, CShort(Me.cboType.SelectedIndex), intTime, dDate, Me.txtDistance.Text, Me.cboCountries.Text, Me.cboDivision.Text, Me.txtDivisionPosition.Text, Me.txtOverallPosition.Text, Me.txtComment.Text, Me.txtHiddenComment.Text, Me.txtImagePath.Text, Me.txtThumbnailPath.Text, Me.txtUrl.Text, dgTime, Me.cboOrganizer.Text, Me.chkVirtual.Checked) Then Exit Sub
+        If Not AddRun(frmMain.sConn, Me.cboRoute.Text, Me.cboLocation.Text, CShort(Me.cboType.SelectedIndex), intTime, strDate, Me.txtDistance.Text, Me.cboCountries.Text, Me.cboDivision.Text, Me.txtDivisionPosition.Text, Me.txtOverallPosition.Text, Me.txtComment.Text, Me.txtHiddenComment.Text, Me.txtImagePath.Text, Me.txtThumbnailPath.Text, Me.txtUrl.Text, intShoes, Me.cboOrganizer.Text, Me.chkVirtual.Checked) Then Exit Sub
 
         ' The year list is only rebuilt when the saved run's year is missing from it.
-        If Not YearExistsInCombobox(Year(CDate(dDate)).ToString, frmMain.cboYear) Then
+        If Not YearExistsInCombobox(Year(CDate(strDate)).ToString, frmMain.cboYear) Then
             frmMain.EnumYears(frmMain.sConn, frmMain.cboYear)
         End If
 
@@ -126,11 +126,9 @@ Public Class frmAdd
     End Sub
 
     Private Sub frmAdd_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' Here arrShoes is a local that only holds the saved type index, not the shoe array used
-        ' in cmdOK_Click.
-        Dim intCount As Short, arrShoes As Integer
+        Dim intCount As Short, intType As Integer
         Me.Text = My.Resources.strAddNewTrainingOrCompetition
-        arrShoes = My.Settings.Type
+        intType = My.Settings.Type
 
         Dim toolTip1 As New ToolTip()
 
@@ -147,7 +145,7 @@ Public Class frmAdd
         Me.cboType.Items.Add(My.Resources.strCompetition)
         ' Assigning SelectedIndex raises cboType_SelectedIndexChanged, which calls SwitchView and
         ' saves the same index back to settings. A stored value other than -1, 0 or 1 throws here.
-        Me.cboType.SelectedIndex = arrShoes
+        Me.cboType.SelectedIndex = intType
         Me.lblType.Text = My.Resources.strType
 
         Me.lblDate.Text = My.Resources.strDate
@@ -161,7 +159,7 @@ Public Class frmAdd
         Me.lblDivisionPosition.Text = My.Resources.String29
         Me.lblOverallPosition.Text = My.Resources.String30
 
-        Call SwitchView(arrShoes)
+        Call SwitchView(intType)
 
         Me.txtDistance.Text = ""
         For intCount = 0 To 23
@@ -211,7 +209,7 @@ Public Class frmAdd
         Call CheckFields()
     End Sub
 
-    Private Function AddRun(ByVal strConn As String, ByVal strName As String, ByVal strLocation As String, ByVal intRace As Int16, ByVal intTime As Integer, ByVal dDate As String, ByVal strDistance As String, ByVal strCountry As String, ByVal strDivision As String, ByVal strDivisionPosition As String, ByVal strOverallPosition As String, ByVal strComment As String, ByVal strHiddenComment As String, ByVal strImagePath As String, ByVal strThumbnailPath As String, ByVal strUrl As String, ByVal intShoes As Integer, ByVal strOrganizer As String, ByVal bolVirtualRace As Boolean) As Boolean
+    Private Function AddRun(ByVal strConn As String, ByVal strName As String, ByVal strLocation As String, ByVal intRace As Int16, ByVal intTime As Integer, ByVal strDate As String, ByVal strDistance As String, ByVal strCountry As String, ByVal strDivision As String, ByVal strDivisionPosition As String, ByVal strOverallPosition As String, ByVal strComment As String, ByVal strHiddenComment As String, ByVal strImagePath As String, ByVal strThumbnailPath As String, ByVal strUrl As String, ByVal intShoes As Integer, ByVal strOrganizer As String, ByVal bolVirtualRace As Boolean) As Boolean
         If Len(strConn) = 0 Then Exit Function
 
         Dim objOleDbConn As New OleDb.OleDbConnection
@@ -219,18 +217,18 @@ Public Class frmAdd
 
         ' Distance, time, race, shoes and the virtual flag are written into the SQL text, not
         ' bound. A decimal comma becomes a dot so the number literal is valid.
-        Dim strDistance2 As String = IIf(Len(strDistance) = 0, "NULL", Replace(strDistance, ",", "."))
+        Dim sqlDistance As String = IIf(Len(strDistance) = 0, "NULL", Replace(strDistance, ",", "."))
         ' Len of an Integer is its size, so only a total of 0 seconds is stored as NULL. The same
-        ' applies to strShoes, which stores 0 when no shoe is chosen.
-        Dim intTime2 As String = IIf(Len(intTime) = 0 Or intTime = 0, "NULL", intTime)
-        Dim strShoes As String = IIf(Len(intShoes) = 0, "NULL", intShoes.ToString)
+        ' applies to sqlShoes, which stores 0 when no shoe is chosen.
+        Dim sqlTime As String = IIf(Len(intTime) = 0 Or intTime = 0, "NULL", intTime)
+        Dim sqlShoes As String = IIf(Len(intShoes) = 0, "NULL", intShoes.ToString)
 
         Dim strSQL As String = "INSERT INTO Running([Name], Location, Distance, [Time], [Date], Division, DivisionPosition, OverallPosition, Country, Comment, HiddenComment, ImagePath, ThumbnailPath, Url, Race, Shoes, Organizer, VirtualRace) " & _
-        "VALUES(?, ?, " & strDistance2 & ", " & _
-        intTime2 & ", #" & dDate & "#, " & _
+        "VALUES(?, ?, " & sqlDistance & ", " & _
+        sqlTime & ", #" & strDate & "#, " & _
         "?, ?, " & _
         "?, ?, " & _
-        "?, ?, ?, ?, ?, " & intRace & ", " & strShoes & ", ?, " & bolVirtualRace & ")"
+        "?, ?, ?, ?, ?, " & intRace & ", " & sqlShoes & ", ?, " & bolVirtualRace & ")"
 
         objOleDbConn.ConnectionString = strConn
         objOleDbConn.Open()

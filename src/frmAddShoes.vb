@@ -17,7 +17,7 @@ Partial Public Class frmAddShoes
         Me.Close()
     End Sub
 
-    Private Sub frmNewShoes_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAddShoes_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = My.Resources.strAddShoes
         Me.cmdCancel.Text = My.Resources.strCancel
         Me.cmdOK.Text = My.Resources.strOK
@@ -37,8 +37,7 @@ Partial Public Class frmAddShoes
         Dim cnn As New OleDbConnection
         Dim cmd As OleDbCommand
 
-        Dim intRows As Integer
-        Dim strWhat As String
+        Dim sqlComment As String
 
         cnn.ConnectionString = strConn
         cnn.Open()
@@ -49,15 +48,15 @@ Partial Public Class frmAddShoes
 
             ' OLE DB parameters are positional, so the placeholder count must match the parameters
             ' added: one for an empty comment, two otherwise.
-            strWhat = CType(IIf(Len(strComment) > 0, "?", "NULL"), String)
-            cmd.CommandText = "INSERT INTO Shoes(Description, Comment, Active) VALUES(?, " & strWhat & ", -1)"
+            sqlComment = CType(IIf(Len(strComment) > 0, "?", "NULL"), String)
+            cmd.CommandText = "INSERT INTO Shoes(Description, Comment, Active) VALUES(?, " & sqlComment & ", -1)"
             cmd.Parameters.AddWithValue("@Description", If(strName, ""))
             If Len(strComment) > 0 Then
                 cmd.Parameters.AddWithValue("@Comment", strComment)
             End If
 
             Try
-                intRows = cmd.ExecuteNonQuery()
+                cmd.ExecuteNonQuery()
             Catch exc As OleDbException
                 System.Windows.Forms.MessageBox.Show(exc.Message, "AddShoes")
             End Try

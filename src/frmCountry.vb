@@ -34,10 +34,7 @@ Public Class frmCountry
 
 
 		' fyll listan med alla länder
-		Dim arrCountries() As String
-		arrCountries = GetAllCountries()
-
-		For Each strName As String In arrCountries
+		For Each strName As String In GetAllCountries()
 			Me.lvwCountries.Items.Add(strName)
 		Next strName
 

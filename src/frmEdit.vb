@@ -443,7 +443,7 @@ Public Class frmEdit
             ' The shoe ID goes straight into the SQL text rather than through a placeholder, so it
             ' takes no parameter slot. Len treats a Nothing tag as length 0, so a run without
             ' shoes writes NULL.
-            sqlShoes = CStr(strShoesID.ToString)
+            sqlShoes = strShoesID
         End If
         If strOrganizer.Length = 0 Then
             sqlOrganizer = "NULL"

@@ -63,26 +63,26 @@ Public Class frmNewEvent
     Private Function AddEvent(ByVal strConn As String, ByVal dtRaceDate As Date, _
         ByVal strRaceName As String, ByVal strDescription As String, _
         ByVal strUrl As String) As Integer
-        Dim sTitle As Object
-        Dim sDescription As Object
-        Dim sLink As Object
+        Dim objTitle As Object
+        Dim objDescription As Object
+        Dim objLink As Object
         Dim oConn As System.Data.OleDb.OleDbConnection
         Dim oCmd As System.Data.OleDb.OleDbCommand
         Dim nResult As Integer = 0
 
         ' Empty fields are stored as NULL rather than as empty strings.
         If strConn.Length <> 0 Then
-            sTitle = DBNull.Value
+            objTitle = DBNull.Value
             If strRaceName.Length > 0 Then
-                sTitle = strRaceName
+                objTitle = strRaceName
             End If
-            sDescription = DBNull.Value
+            objDescription = DBNull.Value
             If strDescription.Length > 0 Then
-                sDescription = strDescription
+                objDescription = strDescription
             End If
-            sLink = DBNull.Value
+            objLink = DBNull.Value
             If strUrl.Length > 0 Then
-                sLink = strUrl
+                objLink = strUrl
             End If
 
             oConn = New System.Data.OleDb.OleDbConnection
@@ -102,9 +102,9 @@ Public Class frmNewEvent
                 ' OLE DB binds the ? markers by position, not by name, so these Add calls must
                 ' stay in the same order as the column list.
                 oCmd.Parameters.Add("@RaceDate", System.Data.OleDb.OleDbType.Date).Value = dtRaceDate
-                oCmd.Parameters.Add("@RaceName", System.Data.OleDb.OleDbType.VarWChar).Value = sTitle
-                oCmd.Parameters.Add("@Description", System.Data.OleDb.OleDbType.VarWChar).Value = sDescription
-                oCmd.Parameters.Add("@Url", System.Data.OleDb.OleDbType.VarWChar).Value = sLink
+                oCmd.Parameters.Add("@RaceName", System.Data.OleDb.OleDbType.VarWChar).Value = objTitle
+                oCmd.Parameters.Add("@Description", System.Data.OleDb.OleDbType.VarWChar).Value = objDescription
+                oCmd.Parameters.Add("@Url", System.Data.OleDb.OleDbType.VarWChar).Value = objLink
                 Try
                     nResult = oCmd.ExecuteNonQuery()
                 Catch oEx As System.Data.OleDb.OleDbException

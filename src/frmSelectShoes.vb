@@ -75,7 +75,6 @@ Public Class frmSelectShoes
 
     Private Sub ListShoes(sConn As String, ByRef lvw As ListView)
         Dim i As Integer
-        Dim sCommand As String
         Dim oConn As New Data.OleDb.OleDbConnection
         Dim oCmd As Data.OleDb.OleDbCommand
         Dim oRdr As Data.OleDb.OleDbDataReader
@@ -97,8 +96,7 @@ Public Class frmSelectShoes
         oCmd = New Data.OleDb.OleDbCommand
         oCmd.Connection = oConn
         ' Get last run time for the shoes with the latest time
-        sCommand = "SELECT s.ID, s.Description, s.Active, ROUND(SUM(r.Distance) / 1000, 1) AS km, MAX(r.Date) AS LatestDate FROM Shoes s LEFT JOIN Running r ON s.ID = r.Shoes GROUP BY s.ID, s.Description, s.Active ORDER BY s.Description"
-        oCmd.CommandText = sCommand
+        oCmd.CommandText = "SELECT s.ID, s.Description, s.Active, ROUND(SUM(r.Distance) / 1000, 1) AS km, MAX(r.Date) AS LatestDate FROM Shoes s LEFT JOIN Running r ON s.ID = r.Shoes GROUP BY s.ID, s.Description, s.Active ORDER BY s.Description"
 
         Try
             oRdr = oCmd.ExecuteReader

@@ -37,7 +37,7 @@ Public Class frmUpdate
 
     Private Sub UpdateVersion()
         Dim source As String
-        Dim downloadFiles As String
+        Dim strDownloadPath As String
         lblStatus.Text = "Säkerhetskopierar " & Application.ProductName & "..."
         Application.DoEvents()
         Threading.Thread.Sleep(1000)
@@ -52,15 +52,15 @@ Public Class frmUpdate
         Threading.Thread.Sleep(1000)
 
         source = My.Settings.UpdateUrl & "Joggaren.exe"
-        downloadFiles = Path.GetDirectoryName(Application.ExecutablePath) + "\Joggaren.exe"
+        strDownloadPath = Path.GetDirectoryName(Application.ExecutablePath) + "\Joggaren.exe"
         Try
             Dim Client As New WebClient()
-            If Not (File.Exists(downloadFiles)) Then
+            If Not (File.Exists(strDownloadPath)) Then
                 lblStatus.Text = "Laddar ner ny version..."
                 Application.DoEvents()
-                Client.DownloadFile(source, downloadFiles)
+                Client.DownloadFile(source, strDownloadPath)
                 Threading.Thread.Sleep(1000)
-                If File.Exists(downloadFiles) Then
+                If File.Exists(strDownloadPath) Then
                     lblStatus.Text = "Ny version nedladdad. Starta om programmet."
                     Application.DoEvents()
                     btnNo.Visible = False
