@@ -195,13 +195,14 @@ Partial Public Class frmMain
             Case "Run"
                 Select Case tabMain.SelectedTab.Name
                     Case "Running"
-                        ' The Running, Events and Aims forms open only when a connection string is
-                        ' set; Shoes does not check.
+                        ' The forms open only when a connection string is set.
                         If Len(sConn) > 0 Then
                             frmAdd.Show()
                         End If
                     Case "Shoes"
-                        frmAddShoes.Show()
+                        If Len(sConn) > 0 Then
+                            frmAddShoes.Show()
+                        End If
                     Case "Events"
                         If Len(sConn) > 0 Then
                             frmNewEvent.ShowDialog()

@@ -790,6 +790,9 @@ Module modGeneral
     ''' passed.
     ''' </summary>
     Public Sub SaveSettings(ByVal strConn As String, ByVal strGarminUserID As String)
+
+        If Len(strConn) = 0 Then Exit Sub
+
         Dim oCN As System.Data.OleDb.OleDbConnection = New System.Data.OleDb.OleDbConnection()
 
         oCN.ConnectionString = strConn
